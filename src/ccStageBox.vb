@@ -1,0 +1,102 @@
+Imports System.ComponentModel
+Imports System.ComponentModel.Design
+
+Public Class ccStageBox
+    Implements ITPFrameBox
+    Friend mStages As sStages
+    Friend WithEvents mPanel As System.Windows.Forms.Panel = New System.Windows.Forms.Panel
+    Friend mLocation As Point
+    ''' <summary>
+    ''' Hides the box and drops the panel reference, so a later RefreshBox does nothing.
+    ''' </summary>
+    Public Overloads Sub Dispose() Implements ITPFrameBox.Dispose
+        Me.Visible = False
+        Me.mPanel = Nothing
+    End Sub
+
+    Public Sub New(ByRef pStages As sStages)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        MyInit(pStages)
+    End Sub
+
+#Region " Handle Changing Workflow and Tasks "
+
+    Private Sub HandleChangedDuration()
+        RefreshBox()
+    End Sub
+    ''' <summary>
+    ''' A new order needs the rows rebuilt; the other changes only need values refreshed in place.
+    ''' </summary>
+    Private Sub HandleChangedOrder()
+        ReloadBox()
+    End Sub
+    Private Sub HandleChangedDriver()
+        RefreshBox()
+    End Sub
+    Private Sub HandleChangedDates()
+        RefreshBox()
+    End Sub
+
+#Region " Update, Add, and Delete Rows "
+
+    Public Sub ReloadBox()
+        mStages.RecalcDates()
+        MyInit(mStages)
+    End Sub
+    Public Sub RefreshBox() Implements ITPFrameBox.RefreshBox
+        If Not mStages Is Nothing And Not mPanel Is Nothing Then
+            mStages.RecalcDates()
+            Dim myControl As Control
+            Dim myStageRow As ccStageRow
+            For Each myControl In mPanel.Controls
+                If TypeOf myControl Is ccStageRow Then
+                    myStageRow = CType(myControl, ccStageRow)
+                    myStageRow.RefreshValues()
+                End If
+            Next
+
+            mLblTotalDuration.Text = "Total Duration: " & mStages.Duration() & " weeks."
+
+            RaiseEvent CostChange()
+        End If
+    End Sub
+    Public Sub Delete() Implements ITPFrameBox.Delete
+        Dim myControl As Control
+        Dim myRow As ccStageRow
+        Dim myChanged As Boolean = False
+        ' Rows stay in the panel during this loop and only the stage list changes; ReloadBox
+        ' rebuilds the rows afterwards.
+        For Each myControl In mPanel.Controls
+            If TypeOf myControl Is ccStageRow Then
+                myRow = CType(myControl, ccStageRow)
+                If myRow.mCheckBox.Checked Then
+                    myRow.mStages.Delete(myRow.mStage)
+                    myChanged = True
+                End If
+            End If
+        Next
+
+        ' CostChange fires only when a checked row was deleted, but the box reloads either way.
+        If myChanged Then
+            RaiseEvent CostChange()
+        End If
+
+        ReloadBox()
+    End Sub
+    Public Sub Add() Implements ITPFrameBox.Add
+        Dim myStageEdit As New fStageEdit(mStages, Nothing)
+        ' Blocks until the edit form closes; the box reloads whether or not a stage was added.
+        myStageEdit.ShowDialog()
+        ReloadBox()
+    End Sub
+
+#End Region
+
+#End Region
+    Public Event CostChange() Implements ITPFrameBox.CostChange
+End Class

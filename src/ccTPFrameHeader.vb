@@ -1,0 +1,24 @@
+Option Strict On
+Option Explicit On 
+Option Compare Binary
+
+''' <summary>
+''' Header section; declares the update and cost events but never raises them.
+''' </summary>
+Public Class ccTPFrameHeader
+    Inherits System.Windows.Forms.UserControl
+
+    Public Event UpdateFooter()
+    Public Event UpdateRows()
+    Public Event UpdateHeader()
+    Public Event CostChange()
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call.
+    End Sub
+End Class

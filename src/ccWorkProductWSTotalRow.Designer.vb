@@ -1,0 +1,99 @@
+Option Strict On
+Option Explicit On 
+Imports System.Windows.Forms
+
+Partial Class ccWorkProductWSTotalRow
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl1 overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents mLblStage1 As System.Windows.Forms.Label
+    Friend WithEvents mPanelStage As System.Windows.Forms.Panel
+    Friend WithEvents mPanelTitle As System.Windows.Forms.Panel
+    Friend WithEvents mChk As System.Windows.Forms.CheckBox
+    Friend WithEvents mLblDesc As System.Windows.Forms.Label
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.mPanelTitle = New System.Windows.Forms.Panel
+        Me.mLblDesc = New System.Windows.Forms.Label
+        Me.mChk = New System.Windows.Forms.CheckBox
+        Me.mPanelStage = New System.Windows.Forms.Panel
+        Me.mLblStage1 = New System.Windows.Forms.Label
+        Me.mPanelTitle.SuspendLayout()
+        Me.mPanelStage.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'mPanelTitle
+        '
+        Me.mPanelTitle.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.mPanelTitle.Controls.Add(Me.mLblDesc)
+        Me.mPanelTitle.Controls.Add(Me.mChk)
+        Me.mPanelTitle.Location = New System.Drawing.Point(0, 0)
+        Me.mPanelTitle.Name = "mPanelTitle"
+        Me.mPanelTitle.Size = New System.Drawing.Size(512, 20)
+        Me.mPanelTitle.TabIndex = 0
+        '
+        'mLblDesc
+        '
+        Me.mLblDesc.Location = New System.Drawing.Point(32, 0)
+        Me.mLblDesc.Name = "mLblDesc"
+        Me.mLblDesc.Size = New System.Drawing.Size(480, 20)
+        Me.mLblDesc.TabIndex = 3
+        Me.mLblDesc.Text = "TOTAL HOURS"
+        Me.mLblDesc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'mChk
+        '
+        Me.mChk.Location = New System.Drawing.Point(6, 0)
+        Me.mChk.Name = "mChk"
+        Me.mChk.Size = New System.Drawing.Size(32, 20)
+        Me.mChk.TabIndex = 2
+        Me.mChk.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.mChk.Visible = False
+        '
+        'mPanelStage
+        '
+        Me.mPanelStage.Controls.Add(Me.mLblStage1)
+        Me.mPanelStage.Location = New System.Drawing.Point(512, 0)
+        Me.mPanelStage.Name = "mPanelStage"
+        Me.mPanelStage.Size = New System.Drawing.Size(202, 20)
+        Me.mPanelStage.TabIndex = 1
+        '
+        'mLblStage1
+        '
+        Me.mLblStage1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.mLblStage1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.mLblStage1.Location = New System.Drawing.Point(0, 0)
+        Me.mLblStage1.Name = "mLblStage1"
+        Me.mLblStage1.Size = New System.Drawing.Size(202, 20)
+        Me.mLblStage1.TabIndex = 0
+        Me.mLblStage1.Text = "Stage 1"
+        Me.mLblStage1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'ccWorkProductWSTotalRow
+        '
+        Me.Controls.Add(Me.mPanelStage)
+        Me.Controls.Add(Me.mPanelTitle)
+        Me.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Name = "ccWorkProductWSTotalRow"
+        Me.Size = New System.Drawing.Size(720, 20)
+        Me.mPanelTitle.ResumeLayout(False)
+        Me.mPanelStage.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

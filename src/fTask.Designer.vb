@@ -1,0 +1,188 @@
+Option Strict Off
+Option Explicit On
+Partial Class fTask
+#Region "Windows Form Designer generated code "
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+	Friend WithEvents mLblStage As System.Windows.Forms.Label
+	Friend WithEvents mLblWorkStream As System.Windows.Forms.Label
+	Friend WithEvents mBtnSave As System.Windows.Forms.Button
+	Friend WithEvents mTxtTotalPercent As System.Windows.Forms.TextBox
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+    Friend WithEvents mPanelSample As Panel
+    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents TextBox2 As TextBox
+    Friend WithEvents mPanel As Panel
+    Friend WithEvents mLblTask As Label
+    Friend WithEvents mLblSkillSet As Label
+    Friend WithEvents mLblPercetn As Label
+    Friend WithEvents Label1 As Label
+    <DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(fTask))
+        Me.mLblStage = New System.Windows.Forms.Label
+        Me.mLblTask = New System.Windows.Forms.Label
+        Me.mLblWorkStream = New System.Windows.Forms.Label
+        Me.mLblPercetn = New System.Windows.Forms.Label
+        Me.mPanel = New System.Windows.Forms.Panel
+        Me.mPanelSample = New System.Windows.Forms.Panel
+        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.mBtnSave = New System.Windows.Forms.Button
+        Me.mTxtTotalPercent = New System.Windows.Forms.TextBox
+        Me.mLblSkillSet = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.mPanel.SuspendLayout()
+        Me.mPanelSample.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'mLblStage
+        '
+        Me.mLblStage.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.mLblStage.Location = New System.Drawing.Point(16, 8)
+        Me.mLblStage.Name = "mLblStage"
+        Me.mLblStage.Size = New System.Drawing.Size(280, 24)
+        Me.mLblStage.TabIndex = 0
+        Me.mLblStage.Text = "Stage Name"
+        '
+        'mLblTask
+        '
+        Me.mLblTask.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.mLblTask.Location = New System.Drawing.Point(88, 80)
+        Me.mLblTask.Name = "mLblTask"
+        Me.mLblTask.Size = New System.Drawing.Size(200, 24)
+        Me.mLblTask.TabIndex = 1
+        Me.mLblTask.Text = "Task"
+        '
+        'mLblWorkStream
+        '
+        Me.mLblWorkStream.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.mLblWorkStream.Location = New System.Drawing.Point(48, 32)
+        Me.mLblWorkStream.Name = "mLblWorkStream"
+        Me.mLblWorkStream.Size = New System.Drawing.Size(312, 24)
+        Me.mLblWorkStream.TabIndex = 2
+        Me.mLblWorkStream.Text = "Work Stream Name"
+        '
+        'mLblPercetn
+        '
+        Me.mLblPercetn.Location = New System.Drawing.Point(376, 80)
+        Me.mLblPercetn.Name = "mLblPercetn"
+        Me.mLblPercetn.Size = New System.Drawing.Size(40, 24)
+        Me.mLblPercetn.TabIndex = 3
+        Me.mLblPercetn.Text = "%"
+        '
+        'mPanel
+        '
+        Me.mPanel.AutoScroll = True
+        Me.mPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.mPanel.Controls.Add(Me.mPanelSample)
+        Me.mPanel.Location = New System.Drawing.Point(24, 104)
+        Me.mPanel.Name = "mPanel"
+        Me.mPanel.Size = New System.Drawing.Size(472, 144)
+        Me.mPanel.TabIndex = 4
+        '
+        'mPanelSample
+        '
+        Me.mPanelSample.Controls.Add(Me.TextBox2)
+        Me.mPanelSample.Controls.Add(Me.TextBox1)
+        Me.mPanelSample.Location = New System.Drawing.Point(0, 0)
+        Me.mPanelSample.Name = "mPanelSample"
+        Me.mPanelSample.Size = New System.Drawing.Size(448, 40)
+        Me.mPanelSample.TabIndex = 0
+        Me.mPanelSample.Visible = False
+        '
+        'TextBox2
+        '
+        Me.TextBox2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TextBox2.Location = New System.Drawing.Point(360, 8)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(80, 21)
+        Me.TextBox2.TabIndex = 1
+        Me.TextBox2.Text = "TextBox2"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TextBox1.Location = New System.Drawing.Point(8, 8)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(256, 21)
+        Me.TextBox1.TabIndex = 0
+        Me.TextBox1.Text = "TextBox1"
+        '
+        'mBtnSave
+        '
+        Me.mBtnSave.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.mBtnSave.Location = New System.Drawing.Point(224, 288)
+        Me.mBtnSave.Name = "mBtnSave"
+        Me.mBtnSave.Size = New System.Drawing.Size(96, 23)
+        Me.mBtnSave.TabIndex = 5
+        Me.mBtnSave.Text = "OK"
+        '
+        'mTxtTotalPercent
+        '
+        Me.mTxtTotalPercent.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.mTxtTotalPercent.Enabled = False
+        Me.mTxtTotalPercent.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.mTxtTotalPercent.Location = New System.Drawing.Point(376, 256)
+        Me.mTxtTotalPercent.Name = "mTxtTotalPercent"
+        Me.mTxtTotalPercent.Size = New System.Drawing.Size(72, 21)
+        Me.mTxtTotalPercent.TabIndex = 7
+        Me.mTxtTotalPercent.Text = ""
+        '
+        'mLblSkillSet
+        '
+        Me.mLblSkillSet.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.mLblSkillSet.Location = New System.Drawing.Point(88, 56)
+        Me.mLblSkillSet.Name = "mLblSkillSet"
+        Me.mLblSkillSet.Size = New System.Drawing.Size(320, 24)
+        Me.mLblSkillSet.TabIndex = 8
+        Me.mLblSkillSet.Text = "Skill Set Name"
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(144, 256)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(224, 24)
+        Me.Label1.TabIndex = 9
+        Me.Label1.Text = "Total Percent must equal 100"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'fTask
+        '
+        Me.AcceptButton = Me.mBtnSave
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
+        Me.BackColor = System.Drawing.Color.Wheat
+        Me.ClientSize = New System.Drawing.Size(520, 325)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.mLblSkillSet)
+        Me.Controls.Add(Me.mTxtTotalPercent)
+        Me.Controls.Add(Me.mBtnSave)
+        Me.Controls.Add(Me.mPanel)
+        Me.Controls.Add(Me.mLblPercetn)
+        Me.Controls.Add(Me.mLblWorkStream)
+        Me.Controls.Add(Me.mLblTask)
+        Me.Controls.Add(Me.mLblStage)
+        Me.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "fTask"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Tasks"
+        Me.mPanel.ResumeLayout(False)
+        Me.mPanelSample.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+#End Region
+End Class
