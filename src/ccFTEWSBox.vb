@@ -189,7 +189,7 @@ Public Class ccFTEWSBox
             Exit Sub
         End Try
 
-        lProjectPanel.LoadBox(sTPConst.BoxType.FTETSBox, Nothing)
+        lProjectPanel.LoadBox(sTPConst.BoxType.FTE, Nothing)
 
     End Sub
 End Class

@@ -120,7 +120,7 @@ Public Class ccFTEWSRow
             MsgBox(ex.ToString)
             Exit Sub
         End Try
-        wPanel.LoadBox(sTPConst.BoxType.BOX_WORKPLAN, Nothing)
+        wPanel.LoadBox(sTPConst.BoxType.FTE, Nothing)
 
     End Sub
 

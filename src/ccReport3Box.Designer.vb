@@ -1,4 +1,4 @@
-Public Class ccReport3Box
+Partial Public Class ccReport3Box
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.

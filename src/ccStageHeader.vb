@@ -12,6 +12,16 @@ Public Class ccStageHeader
 
 #Region " Initialization "
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
     Public Sub New(ByRef pTPProject As sTPProject, ByVal pStageDates As Boolean, Optional ByVal pShowLink As Boolean = True, Optional ByVal pMakeHigh As Boolean = False)
         ' Runs the designer setup before any labels are added.
         Me.New()

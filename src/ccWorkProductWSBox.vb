@@ -264,7 +264,7 @@ Public Class ccWorkProductWSBox
             Return
         End Try
 
-        mFWorkProductSkills.LoadBox(sTPConst.BoxType.eWorkProductSkills, Nothing)
+        mFWorkProductSkills.LoadBox(sTPConst.BoxType.FTE, Nothing)
 
     End Sub
 

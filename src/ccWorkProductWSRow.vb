@@ -178,7 +178,7 @@ Public Class ccWorkProductWSRow
         Try : panelProject = CType(Me.FindForm, fCydetecPlanner).mPanelProject
         Catch ex As Exception : MsgBox(ex.ToString) : Exit Sub
         End Try
-        panelProject.LoadBox(sTPConst.BoxType.Project, Nothing)
+        panelProject.LoadBox(sTPConst.BoxType.FTE, Nothing)
     End Sub
 
     Private Sub mCheckUseCustom_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mCheckUseCustom.CheckedChanged

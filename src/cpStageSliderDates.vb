@@ -26,7 +26,7 @@ Public Class cpStageSliderDates
         ' Shows "start - end" using each date's default string form, so the format follows the
         ' current culture.
         mLabelDates.Text = mStage.StartDate & " - " & mStage.EndDate
-        mLabelDates.Font = TPlanner_BL.sTPConst.FontLinkLabel
+        mLabelDates.Font = sTPConst.FontLinkLabel
         Me.Width = mLabelDates.Width + 16
 
     End Sub

@@ -4,7 +4,7 @@ Public Class cpStageSliderDuration
 
 #Region "Instance Variables"
 
-    Friend mStage As TPlanner_BL.sStage
+    Friend mStage As sStage
     Private m_Dirty As Boolean
 #End Region
 
@@ -44,22 +44,22 @@ Public Class cpStageSliderDuration
 
     Protected Sub MyInit()
         'Labels
-        mButtonOK.Font = TPlanner_BL.sTPConst.FontLinkLabel
+        mButtonOK.Font = sTPConst.FontLinkLabel
 
     End Sub
 
-    Public Sub New(ByRef pTPProject As TPlanner_BL.sTPProject)
+    Public Sub New(ByRef pTPProject As sTPProject)
         Me.New()
     End Sub
 
-    Public Sub New(ByRef pStage As TPlanner_BL.sStage)
+    Public Sub New(ByRef pStage As sStage)
         Me.New()
 
         mStage = pStage
 
         'Set the form's properties
-        mTextDuration2.Font = TPlanner_BL.sTPConst.FontLinkLabel
-        mLabelDuration.Font = TPlanner_BL.sTPConst.FontLinkLabel
+        mTextDuration2.Font = sTPConst.FontLinkLabel
+        mLabelDuration.Font = sTPConst.FontLinkLabel
 
         mTextDuration2.Text = mStage.Duration
         mTextDuration2.Focus()

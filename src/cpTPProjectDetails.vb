@@ -10,7 +10,7 @@ Public Class cpTPProjectDetails
 
 #Region "Instance Variables"
 
-    Friend mTPProject As TPlanner_BL.sTPProject
+    Friend mTPProject As sTPProject
     Private m_Dirty As Boolean
 
 #End Region
@@ -52,13 +52,13 @@ Public Class cpTPProjectDetails
 
     Protected Sub MyInit()
         'Labels
-        mButtonOK.Font = TPlanner_BL.sTPConst.FontLinkLabel
+        mButtonOK.Font = sTPConst.FontLinkLabel
 
     End Sub
 
 #Region "Methods"
 
-    Public Sub New(ByRef pTPProject As TPlanner_BL.sTPProject)
+    Public Sub New(ByRef pTPProject As sTPProject)
         'Set the form's properties 
         mTPProject = pTPProject
 
@@ -70,7 +70,7 @@ Public Class cpTPProjectDetails
 
         'Set the form's properties
         mTextName.Text = pTPProject.Name
-        mLabelName.Font = TPlanner_BL.sTPConst.FontLinkLabel
+        mLabelName.Font = sTPConst.FontLinkLabel
         mTextRef.Text = pTPProject.Reference
 
         mTxtCustom1.Text = pTPProject.WorkProducts.mCustomName1

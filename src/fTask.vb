@@ -10,6 +10,16 @@ Public Class fTask
     Friend mLoc As Point
 
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
     Public Sub New(ByRef pTPProject As sTPProject, ByRef pFTEStage As sFTEStage)
         Me.New()
         mFTEStage = pFTEStage

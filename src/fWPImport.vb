@@ -358,7 +358,7 @@ loopEnd:
                                         Dim pWS As sWorkProductStage = pWP.GetWorkProductStage(Me.mWorkStream.mWorkstreams.mTPProject.Stages.GetStageByOrder(i))
                                         ' This assumes the stage already has at least one skill
                                         ' set entry. Only the first entry is replaced.
-                                        pWS.mSkillsets.mSkillsets.Item(0).mSkillset = pSkillset
+                                        pWS.mSkillsets.mSkillsets(0).mSkillset = pSkillset
                                         pSkillset = Nothing
                                         pWS = Nothing
                                     End If

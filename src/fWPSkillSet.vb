@@ -4,6 +4,16 @@ Public Class fWPSkillSet
     Friend mLoc As Point
     Friend mSkillsets As sWorkProductSkillsets
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
     Public Sub New(ByRef pTPProject As sTPProject, ByRef pWPStage As sWorkProductStage)
         Me.New()
 

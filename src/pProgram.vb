@@ -7,6 +7,16 @@ Public Class pProgram
     Friend mPoint As Point
     Friend mPointSkill As Point
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
     Public Sub New(ByRef pPlanner As sCydetecPlanner)
         ' This runs the parameterless constructor before the planner is stored.
         MyClass.New()
@@ -78,7 +88,7 @@ Public Class pProgram
     End Sub
 
     Public Sub HandleProjectClick(ByRef pProject As sTPProject)
-        RaiseEvent OpenPanel(ITPPanel.PanelType.ProjectPanel, pProject)
+        RaiseEvent OpenPanel(ITPPanel.PanelType.PROJECT, pProject)
     End Sub
     Public Sub HandleRemoveProject(ByRef pProject As sTPProject)
         mProgram.RemoveProject(pProject)

@@ -23,6 +23,16 @@ Partial Public Class pProject
     ''' Me.New() builds the controls first. mIsLoaded stays False here, so LoadProject must still be
     ''' called to fill the panel.
     ''' </summary>
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
     Public Sub New(ByRef pProject As sTPProject)
         Me.New()
 

@@ -386,12 +386,12 @@ Public Class sSkillsets
     ''' <summary>
     ''' Returns Nothing when there are no skill sets or none matches.
     ''' </summary>
-    Public Function GetSkillsetByID(ByVal pID As Double) As sSkillset
+    Public Function GetSkillsetByID(ByVal pID As String) As sSkillset
         Dim iSkillset As sSkillset
         If Not m_Skillsets Is Nothing Then
             For Each iSkillset In m_Skillsets
 
-                If CDbl(iSkillset.ID) = pID Then
+                If iSkillset.ID = pID Then
                     'this is the skillset!
                     Return iSkillset
                 End If

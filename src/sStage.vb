@@ -2,7 +2,7 @@
 ''' One ordered stage of a project. Duration is in weeks, and the start and end dates are inclusive.
 ''' </summary>
 Public Class sStage
-    Implements IComparable
+    Implements IComparable, IExportType
 
     Friend mHoursPerWeek As Double = 40
     Private m_Order As Int32
@@ -15,6 +15,10 @@ Public Class sStage
     Private m_Stages As sStages
     Private m_Color As System.Drawing.Color = Drawing.Color.WhiteSmoke
     Public mExportID As Double = -1
+
+    Function GetHash() As String Implements IExportType.GetHash
+        Return CStr(m_ID)
+    End Function
 
     Public Property Color() As System.Drawing.Color
         Get

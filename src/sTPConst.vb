@@ -11,6 +11,7 @@ Public Class sTPConst
     ''' Values are set explicitly, so reordering the members does not change their numbers.
     ''' </summary>
     Public Enum BoxType
+        NONE = -1
         WORKSTREAM = 0
         FTE = 1
         WORKPRODUCT = 2

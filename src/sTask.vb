@@ -7,7 +7,7 @@ Public Class sTask
     Public mExportID As Double = -1
     Friend mName As String = ""
     Friend mPercent As Double = 0
-    Friend mID As Double
+    Friend mID As Double = -1
 
     Sub New()
     End Sub
@@ -28,6 +28,10 @@ Public Class sTask
             Return mName.CompareTo(CompTask.mName)
         End If
         Throw New ArgumentException("object is not a task")
+    End Function
+
+    Function GetHash() As String Implements IExportType.GetHash
+        Return CStr(mID)
     End Function
 
 End Class

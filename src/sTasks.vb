@@ -9,6 +9,7 @@ Imports System.Xml
 ''' insertion order.
 ''' </summary>
 Public Class sTasks
+    Implements IExportType
 
 #Region "Constructors"
     Friend mTasks() As sTask
@@ -18,6 +19,10 @@ Public Class sTasks
     ''' </summary>
     Friend Shared mNextTaskID As Double = 0
     Public mExportID As Double = -1
+
+    Function GetHash() As String Implements IExportType.GetHash
+        Return CStr(mExportID)
+    End Function
 #End Region
 
 #Region "Property Functions"

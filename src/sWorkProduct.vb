@@ -93,7 +93,7 @@ Public Class sWorkProduct
                     ' A missing, non-numeric or unknown SkillsetID is ignored and the product
                     ' default is kept.
                     Try
-                        Dim skillset As sSkillset = mWorkProducts.mTPProject.Skillsets.GetSkillsetByID(CDbl(enode.GetAttribute("SkillsetID")))
+                        Dim skillset As sSkillset = mWorkProducts.mTPProject.Skillsets.GetSkillsetByID(enode.GetAttribute("SkillsetID"))
                         If Not IsNothing(skillset) Then DefaultSkillset = skillset
                     Catch ex As Exception
                     End Try

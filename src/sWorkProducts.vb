@@ -144,7 +144,7 @@ Public Class sWorkProducts
         For Each oXmlNode In xmlList
             oXmlElement = CType(oXmlNode, XmlElement)
 
-            Dim oSkillset As sSkillset = mTPProject.Skillsets.GetSkillsetByID(CDbl(oXmlElement.GetAttribute("SkillsetID")))
+            Dim oSkillset As sSkillset = mTPProject.Skillsets.GetSkillsetByID(oXmlElement.GetAttribute("SkillsetID"))
             mWorkProducts(i) = New sWorkProduct(Me, oXmlElement.GetAttribute("Name"), oSkillset)
 
             With mWorkProducts(i)
@@ -246,7 +246,7 @@ Public Class sWorkProducts
         For Each oXmlNode In xmlList
             oXmlElement = CType(oXmlNode, XmlElement)
 
-            Dim oSkillset As sSkillset = mTPProject.Skillsets.GetSkillsetByID(CDbl(oXmlElement.GetAttribute("SkillsetID")))
+            Dim oSkillset As sSkillset = mTPProject.Skillsets.GetSkillsetByID(oXmlElement.GetAttribute("SkillsetID"))
             mWorkProducts(i) = New sWorkProduct(Me, oXmlElement.GetAttribute("Name"), oSkillset)
 
             With mWorkProducts(i)
@@ -409,19 +409,19 @@ Public Class sWorkProducts
         Dim oWPSkillset As sWorkProductSkillset
         Dim bAllreadyAdded As Boolean
 
-        Skillsets = Nothing
+        Dim oSS() As sSkillset = Nothing
 
         For Each wp In mWorkProducts
             If wp.mWorkstream.CalcBasis = sTPConst.CalcBasis.WorkProduct Then
                 For Each oStage In wp.mWPStage
                     If Not oStage.mSkillsets Is Nothing AndAlso Not oStage.mSkillsets.mSkillsets Is Nothing Then
                         For Each oWPSkillset In oStage.mSkillsets.mSkillsets
-                            If Not Skillsets Is Nothing Then
+                            If Not oSS Is Nothing Then
                                 ' The flag is cleared when the skill set is already in the list,
                                 ' matched by reference, and only a set flag appends.
                                 bAllreadyAdded = True
 
-                                For Each oSkillset In Skillsets
+                                For Each oSkillset In oSS
                                     If oSkillset Is oWPSkillset.mSkillset Then
                                         bAllreadyAdded = False
                                         Exit For
@@ -429,12 +429,12 @@ Public Class sWorkProducts
                                 Next
 
                                 If bAllreadyAdded Then
-                                    ReDim Preserve Skillsets(Skillsets.Length)
-                                    Skillsets(Skillsets.Length - 1) = oWPSkillset.mSkillset
+                                    ReDim Preserve oSS(oSS.Length)
+                                    oSS(oSS.Length - 1) = oWPSkillset.mSkillset
                                 End If
                             Else
-                                ReDim Skillsets(0)
-                                Skillsets(0) = oWPSkillset.mSkillset
+                                ReDim oSS(0)
+                                oSS(0) = oWPSkillset.mSkillset
                             End If
                         Next
                     End If
@@ -443,9 +443,10 @@ Public Class sWorkProducts
             End If
         Next
 
-        If Not Skillsets Is Nothing Then
-            System.Array.Sort(Skillsets)
+        If Not oSS Is Nothing Then
+            System.Array.Sort(oSS)
         End If
+        Skillsets = oSS
     End Function
 
     ''' <summary>
@@ -497,17 +498,17 @@ Public Class sWorkProducts
         Dim oWPSkillset As sWorkProductSkillset
         Dim bAllreadyAdded As Boolean
 
-        Skillsets = Nothing
+        Dim oSS() As sSkillset = Nothing
 
         For Each wp In mWorkProducts
             If wp.mWorkstream Is pWorkstream And wp.mWorkstream.CalcBasis = sTPConst.CalcBasis.WorkProduct Then
                 For Each oStage In wp.mWPStage
                     If Not oStage.mSkillsets Is Nothing AndAlso Not oStage.mSkillsets.mSkillsets Is Nothing Then
                         For Each oWPSkillset In oStage.mSkillsets.mSkillsets
-                            If Not Skillsets Is Nothing Then
+                            If Not oSS Is Nothing Then
                                 bAllreadyAdded = True
 
-                                For Each oSkillset In Skillsets
+                                For Each oSkillset In oSS
                                     If oSkillset Is oWPSkillset.mSkillset Then
                                         bAllreadyAdded = False
                                         Exit For
@@ -515,12 +516,12 @@ Public Class sWorkProducts
                                 Next
 
                                 If bAllreadyAdded Then
-                                    ReDim Preserve Skillsets(Skillsets.Length)
-                                    Skillsets(Skillsets.Length - 1) = oWPSkillset.mSkillset
+                                    ReDim Preserve oSS(oSS.Length)
+                                    oSS(oSS.Length - 1) = oWPSkillset.mSkillset
                                 End If
                             Else
-                                ReDim Skillsets(0)
-                                Skillsets(0) = oWPSkillset.mSkillset
+                                ReDim oSS(0)
+                                oSS(0) = oWPSkillset.mSkillset
                             End If
                         Next
                     End If
@@ -529,9 +530,10 @@ Public Class sWorkProducts
             End If
         Next
 
-        If Not Skillsets Is Nothing Then
-            System.Array.Sort(Skillsets)
+        If Not oSS Is Nothing Then
+            System.Array.Sort(oSS)
         End If
+        Skillsets = oSS
     End Function
 
     ''' <summary>
@@ -545,17 +547,17 @@ Public Class sWorkProducts
         Dim oWPSkillset As sWorkProductSkillset
         Dim bAllreadyAdded As Boolean
 
-        Skillsets = Nothing
+        Dim oSS() As sSkillset = Nothing
 
         For Each wp In mWorkProducts
             If wp.mWorkstream Is pWorkstream And wp.mWorkstream.CalcBasis = sTPConst.CalcBasis.WorkProduct Then
                 For Each oStage In wp.mWPStage
                     If oStage.mStage Is pStage Then
                         For Each oWPSkillset In oStage.mSkillsets.mSkillsets
-                            If Not Skillsets Is Nothing Then
+                            If Not oSS Is Nothing Then
                                 bAllreadyAdded = True
 
-                                For Each oSkillset In Skillsets
+                                For Each oSkillset In oSS
                                     If oSkillset Is oWPSkillset.mSkillset Then
                                         bAllreadyAdded = False
                                         Exit For
@@ -563,12 +565,12 @@ Public Class sWorkProducts
                                 Next
 
                                 If bAllreadyAdded Then
-                                    ReDim Preserve Skillsets(Skillsets.Length)
-                                    Skillsets(Skillsets.Length - 1) = oWPSkillset.mSkillset
+                                    ReDim Preserve oSS(oSS.Length)
+                                    oSS(oSS.Length - 1) = oWPSkillset.mSkillset
                                 End If
                             Else
-                                ReDim Skillsets(0)
-                                Skillsets(0) = oWPSkillset.mSkillset
+                                ReDim oSS(0)
+                                oSS(0) = oWPSkillset.mSkillset
                             End If
                         Next
                     End If
@@ -576,9 +578,10 @@ Public Class sWorkProducts
             End If
         Next
 
-        If Not Skillsets Is Nothing Then
-            System.Array.Sort(Skillsets)
+        If Not oSS Is Nothing Then
+            System.Array.Sort(oSS)
         End If
+        Skillsets = oSS
     End Function
 
     ''' <summary>

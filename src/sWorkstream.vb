@@ -1,5 +1,5 @@
 Public Class sWorkstream
-  Implements IComparable
+  Implements IComparable, IExportType
   Private m_Name As String
   Private m_ID As Integer
   Private m_Enabled As Boolean
@@ -12,6 +12,9 @@ Public Class sWorkstream
   Friend mModelVar() As sModelVar
   Friend mDefaultModelVar As sModelVar
   Public mExportID As Double = -1
+  Function GetHash() As String Implements IExportType.GetHash
+    Return CStr(m_ID)
+  End Function
   Public Property Color() As System.Drawing.Color
     Get
       Return m_Color
