@@ -100,7 +100,7 @@ Partial Public Class ccStageSlider
         Me.ResumeLayout()
     End Sub
 
-    Public Sub HandleSlideEnd(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Public Sub HandleSlideEnd(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles mLabelDuration.MouseUp
         ' The old value is kept so DurationChange is raised only when the duration differs after
         ' the dialog closes.
         Dim lOldDuration As Double = mStage.Duration
@@ -124,10 +124,12 @@ Partial Public Class ccStageSlider
 
     End Sub
 
-    Public Sub HandleSlideEndMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub HandleSlideEndMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles mLabelDuration.MouseEnter
+        mLabelDuration.Cursor = Cursors.Hand
     End Sub
 
-    Public Sub HandleSlideEndMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub HandleSlideEndMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles mLabelDuration.MouseLeave
+        mLabelDuration.Cursor = Cursors.Default
     End Sub
 
     Public Sub HandleTitleMouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles mLabelTitle.MouseEnter

@@ -55,7 +55,6 @@ Partial Class ccFTEWSRow
         Me.mLinkMove.TabStop = True
         Me.mLinkMove.Text = "move"
         Me.mLinkMove.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.mLinkMove.Visible = False
         Me.mLinkMove.VisitedLinkColor = System.Drawing.Color.DarkRed
         '
         'mLblDesc

@@ -94,6 +94,7 @@ Public Class ccFTEWSRow
         Dim wFTE As New fFTE(mTPProject, mFTE.mWorkstream, mFTE)
         wFTE.ShowDialog()
         Me.Refresh()
+        RaiseEvent RowChange()
     End Sub
 
     Public Overloads Sub Refresh()

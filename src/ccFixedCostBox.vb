@@ -37,8 +37,48 @@ Public Class ccFixedCostBox
         Call MyInit()
     End Sub
 
+    ''' <summary>
+    ''' Builds the panel under the title: the stage headings, one row per fixed cost in the
+    ''' project's order, then the totals row. RefreshBox places them.
+    ''' </summary>
+    Private Sub MyInit()
+        Dim aRowHead As ccFTEWSRowHead
+        Dim aFixedCostRow As ccFixedCostRow
+        Dim aFixedCost As sFixedCost
+
+        Me.SuspendLayout()
+        mLocation = New Point(0, mLblTitle.Bottom + 10)
+        mPanel = New Panel
+        mPanel.Location = mLocation
+
+        aRowHead = New ccFTEWSRowHead(mTPProject)
+        aRowHead.mLblDesc.Text = "Fixed Cost"
+        aRowHead.Location = New Point(0, 0)
+        mPanel.Controls.Add(aRowHead)
+        mPanel.Width = aRowHead.Width
+        mLocationRow = New Point(0, aRowHead.Height)
+
+        If Not mTPProject.FixedCosts.mFixedCosts Is Nothing Then
+            For Each aFixedCost In mTPProject.FixedCosts.mFixedCosts
+                aFixedCostRow = New ccFixedCostRow(aFixedCost)
+                AddHandler aFixedCostRow.RowChange, AddressOf UpdateTotal
+                AddHandler aFixedCostRow.NameChange, AddressOf HandleNameChange
+                mPanel.Controls.Add(aFixedCostRow)
+                mRows.Add(aFixedCostRow, CStr(aFixedCost.ID))
+            Next
+        End If
+
+        mFixedCostTotalRow = New ccFixedCostTotalRow(mTPProject)
+        mPanel.Controls.Add(mFixedCostTotalRow)
+        Me.Controls.Add(mPanel)
+
+        Call RefreshBox()
+        Me.ResumeLayout(False)
+    End Sub
+
     Private Sub UpdateTotal()
         mFixedCostTotalRow.UpdateTotal()
+        RaiseEvent CostChange()
     End Sub
     Private Sub HandleNameChange()
         Call RefreshBox()

@@ -25,6 +25,32 @@ Public Class ccModelVarBox
         MyInit()
     End Sub
 
+    ''' <summary>
+    ''' Shows the project's conversion factors and builds mPanel with one row per workstream;
+    ''' RefreshBox stacks the rows below the title panel.
+    ''' </summary>
+    Private Sub MyInit()
+        Me.SuspendLayout()
+        mTxtWeekToDay.Text = mTPProject.WeekToDay
+        mTxtDayToHour.Text = mTPProject.DayToHour
+
+        mPanel = New Panel
+        mPanel.Width = mPanelTitle.Width
+        If Not mTPProject.Workstreams.Workstreams Is Nothing Then
+            For Each lWorkstream As sWorkstream In mTPProject.Workstreams.Workstreams
+                mModelVarRow = New ccModelVarRow(lWorkstream)
+                AddHandler mModelVarRow.RowChange, AddressOf RefreshBox
+                mPanel.Controls.Add(mModelVarRow)
+            Next
+        End If
+        ' Added after the title panel, so the rows' panel sits behind it.
+        Me.Controls.Add(mPanel)
+
+        RefreshBox()
+        PositionControls()
+        Me.ResumeLayout(False)
+    End Sub
+
     Private Sub PositionControls()
         Dim lEachCtrl As Control
         Dim lModelVarRow As ccModelVarRow
@@ -34,7 +60,7 @@ Public Class ccModelVarBox
         ' Leaves a 50-pixel margin on each axis around the panel.
         Me.Size = New Size(Me.mPanel.Width + 50, Me.mPanel.Height + 50)
 
-        For Each lEachCtrl In Me.Controls
+        For Each lEachCtrl In Me.mPanel.Controls
             If TypeOf lEachCtrl Is ccModelVarRow Then
                 lModelVarRow = CType(lEachCtrl, ccModelVarRow)
                 lModelVarRow.PositionControls()
@@ -68,6 +94,7 @@ Public Class ccModelVarBox
 
         'Size the panel
         Me.mPanel.Height = lPt.Y
+        PositionControls()
 
         ' Raised on every refresh, even when no value changed.
         RaiseEvent CostChange()

@@ -2,6 +2,7 @@ Partial Public Class ccModelVarStageRow
 
     Friend mWorkstream As sWorkstream
     Friend mStage As sStage
+    Private mTaskLabels As New Collection
 
     Public Event RowChange()
 
@@ -27,6 +28,7 @@ Partial Public Class ccModelVarStageRow
         ' Needs mWorkstream and mStage assigned first.
         SetText()
         mLblStage.Text = mStage.Name
+        Me.ResumeLayout(False)
 
     End Sub
 
@@ -48,6 +50,12 @@ Partial Public Class ccModelVarStageRow
 
         ' Tasks come from the stage entry matched by both workstream ID and stage ID.
         Dim lStage As sWSStage = mWorkstream.mWorkstreams.mTPProject.WSStages.GetWSStage(mWorkstream.ID, mStage.ID)
+        ' Task labels from an earlier SetText are removed first, so a refresh does not add them again.
+        For Each lOldLbl As Label In mTaskLabels
+            Me.Controls.Remove(lOldLbl)
+            lOldLbl.Dispose()
+        Next
+        mTaskLabels.Clear()
         ' With no task list, the designer's label pair shows a single default task at 100%. An
         ' empty but non-null list adds no labels, and both designer labels stay hidden.
         If lStage.mTasks.mTasks Is Nothing Then
@@ -69,6 +77,7 @@ Partial Public Class ccModelVarStageRow
                 nLbl.Location = lLoc
                 nLbl.TextAlign = ContentAlignment.MiddleLeft
                 Me.Controls.Add(nLbl)
+                mTaskLabels.Add(nLbl)
 
                 nLbl = New Label
                 nLbl.Font = New Font(mLblTask.Font, FontStyle.Regular)
@@ -80,6 +89,7 @@ Partial Public Class ccModelVarStageRow
                 nLbl.Location = New Point(mLblPercent.Location.X, lLoc.Y)
                 nLbl.TextAlign = ContentAlignment.MiddleRight
                 Me.Controls.Add(nLbl)
+                mTaskLabels.Add(nLbl)
 
                 ' Rows step by the label height of 40: with three tasks they sit at Y 72, 112 and
                 ' 152, and lLoc.Y ends at 192.

@@ -8,6 +8,7 @@ Public Class ccProjectPartnerBox
     Friend mPanel As Panel
     Friend pFont As Drawing.Font
     Friend mWidth As Double
+    Private mStageLabels As New Collection
 
 #End Region
 
@@ -152,6 +153,12 @@ Public Class ccProjectPartnerBox
             localstagefixedcosts = False
         End If
         '#First let'ss draw the Stage Labels
+        ' Headings from an earlier MyInit are removed first, so RefreshBox does not add them again.
+        For Each aLabel In mStageLabels
+            Controls.Remove(aLabel)
+            aLabel.Dispose()
+        Next
+        mStageLabels.Clear()
 
         For Each aStage In mTPProject.Stages.Stages
             aLabel = New Label
@@ -166,6 +173,7 @@ Public Class ccProjectPartnerBox
             aLabel.BorderStyle = BorderStyle.FixedSingle
             aPoint.X += aLabel.Width - 1
             Call Controls.Add(aLabel)
+            mStageLabels.Add(aLabel)
         Next
         aPoint.X += 2
         '# set width outside of function so I can

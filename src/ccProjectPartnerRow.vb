@@ -81,7 +81,7 @@ Public Class ccProjectPartnerRow
                     .FlatStyle = FlatStyle.Flat
                     ' The image file must exist under the startup folder, or Image.FromFile throws
                     ' and the row is never built.
-                    .Image = Image.FromFile(Application.StartupPath & "\images\task.gif")
+                    .Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "images", "task.gif"))
                     ' HandleTaskOpen converts this Name back with CInt to find the stage, so the
                     ' Name must stay the stage ID.
                     .Name = CStr(lStage.ID)

@@ -32,6 +32,31 @@ Public Class ccSkillsetBox
     End Sub
 
     ''' <summary>
+    ''' Sets the project and builds a new panel with one row per skill set, stacked under the
+    ''' header labels.
+    ''' </summary>
+    Private Sub MyInit(ByRef pTPProject As sTPProject)
+        Dim lSkillset As sSkillset
+        Dim lSkillsetRow As ccSkillsetRow
+
+        m_TPProject = pTPProject
+        mPanel = New Panel
+        mLocation = New Point(lblOverheadPercent.Right, lblName.Bottom)
+        If Not TPProject.Skillsets.Skillsets Is Nothing Then
+            For Each lSkillset In TPProject.Skillsets.Skillsets
+                lSkillsetRow = New ccSkillsetRow(lSkillset)
+                AddHandler lSkillsetRow.SkillsetChange, AddressOf ChangeSkillset
+                lSkillsetRow.Location = New Point(0, mLocation.Y)
+                mPanel.Controls.Add(lSkillsetRow)
+                mLocation.Y += lSkillsetRow.Height
+            Next
+        End If
+        ' Added last, so the panel sits behind the designer's title and header labels.
+        Me.Controls.Add(mPanel)
+        PositionControls()
+    End Sub
+
+    ''' <summary>
     ''' Repaints at once, so the display is current before listeners recalculate costs.
     ''' </summary>
     Private Sub ChangeSkillset()

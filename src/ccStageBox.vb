@@ -24,6 +24,46 @@ Public Class ccStageBox
         MyInit(pStages)
     End Sub
 
+    ''' <summary>
+    ''' Builds one row per stage in stage order, stacked in mPanel under the title, and the
+    ''' total-duration label under them. Called again to rebuild, so old rows go first.
+    ''' </summary>
+    Private Sub MyInit(ByRef pStages As sStages)
+        Me.SuspendLayout()
+        mStages = pStages
+
+        While mPanel.Controls.Count > 0
+            mPanel.Controls(0).Dispose()
+        End While
+        mLocation = New Point(0, 0)
+
+        Dim i As Integer
+        Dim myStageRow As ccStageRow
+        Dim myWidth As Integer = mLblName.Width
+        For i = 0 To mStages.CountOrder - 1
+            myStageRow = New ccStageRow(mStages.GetStageByOrder(i), True, mStages)
+            AddHandler myStageRow.ChangeDuration, AddressOf HandleChangedDuration
+            AddHandler myStageRow.ChangeDates, AddressOf HandleChangedDates
+            AddHandler myStageRow.ChangeDriver, AddressOf HandleChangedDriver
+            AddHandler myStageRow.ChangeOrder, AddressOf HandleChangedOrder
+            myStageRow.Location = mLocation
+            mPanel.Controls.Add(myStageRow)
+            mLocation.Y += myStageRow.Height
+            myWidth = myStageRow.Width
+        Next
+
+        ' The panel starts under the title label and grows with the rows.
+        mPanel.Location = New Point(8, mLblName.Bottom)
+        mPanel.Size = New Size(myWidth, mLocation.Y)
+        Me.Controls.Add(mPanel)
+
+        mLblTotalDuration.Text = "Total Duration: " & mStages.Duration() & " weeks."
+        mLblTotalDuration.Location = New Point(8, mPanel.Bottom + 8)
+        Me.Size = New Size(mPanel.Right + 8, mLblTotalDuration.Bottom + 8)
+
+        Me.ResumeLayout(False)
+    End Sub
+
 #Region " Handle Changing Workflow and Tasks "
 
     Private Sub HandleChangedDuration()

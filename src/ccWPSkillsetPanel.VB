@@ -61,7 +61,7 @@ Public Class ccWPSkillsetPanel
 
     Private Sub mCmbSkillset_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mCmbSkillset.SelectedIndexChanged
         If mIsNew Then
-            mWPSkillset = New sWorkProductSkillset(mCmbSkillset.SelectedItem, 0)
+            mWPSkillset = New sWorkProductSkillset(mCmbSkillset.SelectedItem, mWPSkillset.mPercent)
             If mTxtPercent.Text = "100.00%" Then
                 mWPSkillset.mPercent = 1
             End If

@@ -38,6 +38,65 @@ Public Class ccWorkProductSSBox
 
     End Sub
 
+    ''' <summary>
+    ''' Stage headings under the title, then one row per skill set of the workstream's work
+    ''' products, holding its FTE equivalent in each stage.
+    ''' </summary>
+    Private Sub MyInit()
+        Me.SuspendLayout()
+
+        mPanel = New Panel
+        mPanel.Width = mPanelTitle.Width
+
+        ' Stage columns start right of the skill set name, 128 wide each.
+        Dim lHeadLoc As New Point(312, 40)
+        For Each lStage As sStage In mTPProject.Stages.Stages
+            Dim lLbl As New Label
+            lLbl.BorderStyle = BorderStyle.FixedSingle
+            lLbl.Font = mLblSummary.Font
+            lLbl.Location = lHeadLoc
+            lLbl.Size = New Size(128, 30)
+            lLbl.Text = lStage.Name
+            lLbl.TextAlign = ContentAlignment.MiddleCenter
+            lLbl.UseMnemonic = False
+            lLbl.BackColor = Color.WhiteSmoke
+            mPanel.Controls.Add(lLbl)
+            lHeadLoc.X += lLbl.Width
+        Next
+        If lHeadLoc.X > mPanel.Width Then mPanel.Width = lHeadLoc.X
+
+        Dim lSkillsets() As sSkillset = mTPProject.WorkProducts.Skillsets(mWorkStream)
+        If Not lSkillsets Is Nothing Then
+            For Each lSkillset As sSkillset In lSkillsets
+                mWorkProductSSRow = New ccWorkProductSSRow
+                mWorkProductSSRow.mSkillset = lSkillset
+                mWorkProductSSRow.Width = mPanel.Width
+                mWorkProductSSRow.Refresh()
+
+                Dim lLoc As New Point(312, 0)
+                For Each lStage As sStage In mTPProject.Stages.Stages
+                    Dim lLbl As New Label
+                    lLbl.Font = mWorkProductSSRow.mLnkName.Font
+                    lLbl.Location = lLoc
+                    lLbl.Size = New Size(128, 20)
+                    lLbl.Text = FormatNumber(mTPProject.WorkProducts.GetFTECount(lSkillset, lStage, mWorkStream), 2)
+                    lLbl.TextAlign = ContentAlignment.MiddleCenter
+                    mWorkProductSSRow.mPanel.Controls.Add(lLbl)
+                    lLoc.X += lLbl.Width
+                Next
+
+                mPanel.Controls.Add(mWorkProductSSRow)
+            Next
+        End If
+
+        Me.Controls.Add(mPanel)
+
+        RefreshBox()
+        PositionControls()
+
+        Me.ResumeLayout(False)
+    End Sub
+
     Private Sub PositionControls()
 
         mPanel.Location = New Point(0, 0)

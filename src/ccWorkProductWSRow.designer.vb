@@ -20,6 +20,7 @@ Partial Class ccWorkProductWSRow
     Friend WithEvents mCmbRating As System.Windows.Forms.ComboBox
     Friend WithEvents mCheckUseCustom As System.Windows.Forms.CheckBox
     Friend WithEvents mLblOverride As System.Windows.Forms.Label
+    Friend WithEvents mLinkMove As System.Windows.Forms.LinkLabel
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -30,6 +31,7 @@ Partial Class ccWorkProductWSRow
         Me.mCmbRating = New System.Windows.Forms.ComboBox
         Me.mCmbActivity = New System.Windows.Forms.ComboBox
         Me.mLblDesc = New System.Windows.Forms.LinkLabel
+        Me.mLinkMove = New System.Windows.Forms.LinkLabel
         Me.mPanelStage = New System.Windows.Forms.Panel
         Me.mLblStage1 = New System.Windows.Forms.Label
         Me.mPanelTitle.SuspendLayout()
@@ -45,6 +47,7 @@ Partial Class ccWorkProductWSRow
         Me.mPanelTitle.Controls.Add(Me.mCmbRating)
         Me.mPanelTitle.Controls.Add(Me.mCmbActivity)
         Me.mPanelTitle.Controls.Add(Me.mLblDesc)
+        Me.mPanelTitle.Controls.Add(Me.mLinkMove)
         Me.mPanelTitle.Location = New System.Drawing.Point(0, 0)
         Me.mPanelTitle.Name = "mPanelTitle"
         Me.mPanelTitle.Size = New System.Drawing.Size(512, 36)
@@ -88,13 +91,25 @@ Partial Class ccWorkProductWSRow
         Me.mLblDesc.LinkColor = System.Drawing.Color.DarkRed
         Me.mLblDesc.Location = New System.Drawing.Point(16, 4)
         Me.mLblDesc.Name = "mLblDesc"
-        Me.mLblDesc.Size = New System.Drawing.Size(96, 20)
+        Me.mLblDesc.Size = New System.Drawing.Size(56, 20)
         Me.mLblDesc.TabIndex = 1
         Me.mLblDesc.TabStop = True
         Me.mLblDesc.Text = "Work Product"
         Me.mLblDesc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.mLblDesc.UseMnemonic = False
         Me.mLblDesc.VisitedLinkColor = System.Drawing.Color.DarkRed
+        '
+        'mLinkMove
+        '
+        Me.mLinkMove.LinkColor = System.Drawing.Color.DarkRed
+        Me.mLinkMove.Location = New System.Drawing.Point(72, 4)
+        Me.mLinkMove.Name = "mLinkMove"
+        Me.mLinkMove.Size = New System.Drawing.Size(40, 20)
+        Me.mLinkMove.TabIndex = 2
+        Me.mLinkMove.TabStop = True
+        Me.mLinkMove.Text = "move"
+        Me.mLinkMove.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.mLinkMove.VisitedLinkColor = System.Drawing.Color.DarkRed
         '
         'mPanelStage
         '

@@ -168,7 +168,7 @@ Public Class ccWorkProductWSRow
         Refresh()
     End Sub
 
-    Private Sub mLinkMove_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub mLinkMove_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mLinkMove.LinkClicked
         Dim tFTE As sFTE = Nothing
         Dim fMove As New fMove(mTPProject, tFTE, mWorkProduct)
         fMove.ShowDialog()

@@ -55,7 +55,7 @@ Public Class ccWorkProductWSRowHead
             vBtn.FlatStyle = FlatStyle.Flat
             ' Image.FromFile throws if the image file is missing, which stops the row from being
             ' built.
-            vBtn.Image = Image.FromFile(Application.StartupPath & "\images\task.gif")
+            vBtn.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "images", "task.gif"))
             ' HandleTaskOpen reads the stage ID back from the button's Name, so nothing else may
             ' be stored there.
             vBtn.Name = vStage.ID

@@ -31,6 +31,53 @@ Public Class ccWorkstream2Box
 
     End Sub
 
+    Public Sub New(ByRef pTPProject As sTPProject)
+        Me.New()
+
+        Me.mTPProject = pTPProject
+
+        Me.SuspendLayout()
+        ' The header sits under the title label and the rows stack below it.
+        Me.mHeader = New ccWorkstream2Hdr(Me.mTPProject, Me.mTitleWidth, Me.mRowWidth, Me.mRowHeight)
+        Me.mHeader.Location = New Point(0, Me.mLblName.Bottom + 8)
+        AddHandler Me.mHeader.WidthChange, AddressOf HandleSizeChange
+        AddHandler Me.mHeader.DurationChange, AddressOf HandleDurationChange
+        Me.Controls.Add(Me.mHeader)
+
+        RefreshBox()
+        Me.ResumeLayout(False)
+    End Sub
+
+    Public Sub RefreshBox() Implements ITPFrameBox.RefreshBox
+        ' Work on a copy, because removing rows from Me.Controls while enumerating it would break
+        ' the loop. The extra slot stays Nothing and is skipped.
+        Dim lControls(Me.Controls.Count) As System.Windows.Forms.Control
+        Me.Controls.CopyTo(lControls, 0)
+        For Each lControl As System.Windows.Forms.Control In lControls
+            If TypeOf lControl Is ccWorkstream2Row Then
+                Me.Controls.Remove(lControl)
+                lControl.Dispose()
+            End If
+        Next
+
+        Me.mLocation = New Point(0, Me.mHeader.Bottom)
+        If Not Me.mTPProject.Workstreams.Workstreams Is Nothing Then
+            ' The array is kept sorted by GanttOrder, so rows come out in the workstreams' order.
+            For Each lWorkstream As sWorkstream In Me.mTPProject.Workstreams.Workstreams
+                Dim lRow As New ccWorkstream2Row(lWorkstream, Me.mTitleWidth, Me.mRowWidth, Me.mRowHeight)
+                lRow.Location = Me.mLocation
+                AddHandler lRow.CostChange, AddressOf HandleCostChange
+                AddHandler lRow.OpenWorkstream, AddressOf GoToWorkstream
+                AddHandler lRow.ChangeOrder, AddressOf RefreshBox
+                Me.Controls.Add(lRow)
+                Me.mLocation.Y += lRow.Height
+            Next
+        End If
+
+        PositionControls()
+        RaiseEvent CostChange()
+    End Sub
+
     Private Sub PositionControls()
         Dim cHolder As System.Windows.Forms.Control
         ' Only ccWorkstream2Row children are repositioned. The label and header keep their places.

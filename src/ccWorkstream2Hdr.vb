@@ -31,6 +31,29 @@ Public Class ccWorkstream2Hdr
         MyInit(pTitleWidth, pRowWidth, pRowHeight)
     End Sub
 
+    Private Sub MyInit(ByVal pTitleWidth As Long, ByVal pRowWidth As Long, ByVal pRowHeight As Long)
+        Me.SuspendLayout()
+
+        ' The bars are sized from the project's scale, as the rows are, so both line up.
+        Me.mDefaultRowWidth = pRowWidth
+        Me.mDefaultRowPercent = Me.mTPProject.Scale
+        Me.TitleWidth = pTitleWidth
+        Me.RowWidth = CLng(Me.mDefaultRowWidth * (Me.mDefaultRowPercent / 100))
+        Me.RowHeight = pRowHeight
+        Me.mLabelDurationView.Font = sTPConst.FontLinkLabel
+
+        If Me.mTPProject.Stages.Count > 0 Then
+            For Each lStage As sStage In Me.mTPProject.Stages.Stages
+                Dim lSlider As New ccStageSlider(lStage, Me.RowWidth, Me.RowHeight)
+                AddHandler lSlider.DurationChange, AddressOf HandleDurationChange
+                Me.Controls.Add(lSlider)
+            Next
+        End If
+
+        PositionControls()
+        Me.ResumeLayout(False)
+    End Sub
+
 #Region " Properties "
     Public Property TitleWidth() As Long
         Get

@@ -35,6 +35,34 @@ Public Class ccWorkstream2Row
 
 #End Region
 
+    Private Sub MyInit(ByVal pTitleWidth As Long, ByVal pRowWidth As Long, ByVal pRowHeight As Long)
+        Me.SuspendLayout()
+
+        TitleWidth = pTitleWidth
+        mDefaultRowWidth = pRowWidth
+        mRowWidth = mWorkstream.mWorkstreams.mTPProject.Scale / 100 * mDefaultRowWidth
+        RowHeight = pRowHeight
+        mLabelWorkstream.Font = sTPConst.FontLinkLabel
+        ' The bars start where the title ends, as the header's stage bars do.
+        mPanelRow.Left = mTitleWidth
+
+        For Each lWSStage As sWSStage In mWorkstream.WSStages
+            Dim lSlider As New ccWorkstream2Slider(lWSStage, mRowWidth, mRowHeight)
+            AddHandler lSlider.SelectionChange, AddressOf HandleSelectionChange
+            AddHandler lSlider.RowEnter, AddressOf HandleRowEnter
+            AddHandler lSlider.RowExit, AddressOf HandleRowExit
+            mPanelRow.Controls.Add(lSlider)
+        Next
+
+        ' A click on the row outside the name, buttons and bars opens the workstream's FTE or
+        ' work product box.
+        AddHandler mPanelTitle.Click, AddressOf GoToWorkstreamInfo
+        AddHandler mPanelRow.Click, AddressOf GoToWorkstreamInfo
+
+        PositionControls()
+        Me.ResumeLayout(False)
+    End Sub
+
     Public ReadOnly Property Checked() As Boolean
         Get
             Return mChkWorkstream.Checked

@@ -76,7 +76,7 @@ Public Class cpStageSliderDuration
     End Sub
 
     Public Sub HandleKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles mTextDuration2.KeyPress
-        If e.KeyChar = vbCr Then MyClose()
+        If e.KeyChar = vbCr Then Me.Close()
 
     End Sub
 
@@ -108,8 +108,6 @@ Public Class cpStageSliderDuration
 
             mStage.Stages.RecalcDates()
         End If
-
-        Me.Close()
     End Sub
 
     Private Sub mTextDuration2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mTextDuration2.TextChanged

@@ -61,7 +61,7 @@ Public Class cpWorkstream2HdrScale
     Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mTextScale.KeyPress
         ' Enter in the text box closes the form with the entered value.
         If e.KeyChar = vbCr Then
-            MyClose()
+            Close()
         End If
     End Sub
     Private Sub MyClose()
@@ -77,6 +77,5 @@ Public Class cpWorkstream2HdrScale
         If Not mDurationPercent = l Then
             RaiseEvent DurationPercentChange(l)
         End If
-        MyBase.close()
     End Sub
 End Class

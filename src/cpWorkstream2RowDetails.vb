@@ -80,7 +80,7 @@ Public Class cpWorkstream2RowDetails
     End Sub
     Public Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If e.KeyChar = vbCr Then
-            MyClose()
+            Close()
         End If
     End Sub
     Private Sub MyClose()
@@ -103,8 +103,6 @@ Public Class cpWorkstream2RowDetails
         If bChange = True Then
             RaiseEvent DetailsChange()
         End If
-
-        Me.Close()
 
     End Sub
 End Class

@@ -298,7 +298,7 @@ Public Class fCydetecPlanner
     End Sub
 
     Private Sub MenuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExit.Click
-        If Not Me.ConfirmClose Then Exit Sub
+        ' Close raises Closing, whose handler asks to save.
         Me.Close()
     End Sub
 

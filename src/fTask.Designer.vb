@@ -15,6 +15,7 @@ Partial Class fTask
 	Friend WithEvents mLblStage As System.Windows.Forms.Label
 	Friend WithEvents mLblWorkStream As System.Windows.Forms.Label
 	Friend WithEvents mBtnSave As System.Windows.Forms.Button
+	Friend WithEvents mBtnCancel As System.Windows.Forms.Button
 	Friend WithEvents mTxtTotalPercent As System.Windows.Forms.TextBox
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.
@@ -38,6 +39,7 @@ Partial Class fTask
         Me.TextBox2 = New System.Windows.Forms.TextBox
         Me.TextBox1 = New System.Windows.Forms.TextBox
         Me.mBtnSave = New System.Windows.Forms.Button
+        Me.mBtnCancel = New System.Windows.Forms.Button
         Me.mTxtTotalPercent = New System.Windows.Forms.TextBox
         Me.mLblSkillSet = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
@@ -127,6 +129,15 @@ Partial Class fTask
         Me.mBtnSave.TabIndex = 5
         Me.mBtnSave.Text = "OK"
         '
+        'mBtnCancel
+        '
+        Me.mBtnCancel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.mBtnCancel.Location = New System.Drawing.Point(328, 288)
+        Me.mBtnCancel.Name = "mBtnCancel"
+        Me.mBtnCancel.Size = New System.Drawing.Size(96, 23)
+        Me.mBtnCancel.TabIndex = 6
+        Me.mBtnCancel.Text = "Cancel"
+        '
         'mTxtTotalPercent
         '
         Me.mTxtTotalPercent.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -160,6 +171,7 @@ Partial Class fTask
         'fTask
         '
         Me.AcceptButton = Me.mBtnSave
+        Me.CancelButton = Me.mBtnCancel
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
         Me.BackColor = System.Drawing.Color.Wheat
@@ -169,6 +181,7 @@ Partial Class fTask
         Me.Controls.Add(Me.mLblSkillSet)
         Me.Controls.Add(Me.mTxtTotalPercent)
         Me.Controls.Add(Me.mBtnSave)
+        Me.Controls.Add(Me.mBtnCancel)
         Me.Controls.Add(Me.mPanel)
         Me.Controls.Add(Me.mLblPercetn)
         Me.Controls.Add(Me.mLblWorkStream)

@@ -61,6 +61,33 @@ Public Class fTask
 
     '=======================================================================================
     '=======================================================================================
+    Public Sub InitTasks()
+        Dim lCCTaskPanel As ccTaskPanel
+        Dim lTask As sTask
+        ' One panel per stored task from the top of the list, then a blank one for a new task.
+        mLoc = New Point(0, 0)
+        If Not mTasks.mTasks Is Nothing Then
+            For Each lTask In mTasks.mTasks
+                lCCTaskPanel = New ccTaskPanel(lTask, False)
+                lCCTaskPanel.Location = mLoc
+                AddHandler lCCTaskPanel.NewTask, AddressOf HandleNewTask
+                AddHandler lCCTaskPanel.PercentChange, AddressOf RecalcPercent
+                AddHandler lCCTaskPanel.RemoveTask, AddressOf HandleRemoveTask
+                mPanel.Controls.Add(lCCTaskPanel)
+                mLoc.Y = mLoc.Y + lCCTaskPanel.Height
+            Next
+        End If
+        lCCTaskPanel = New ccTaskPanel(New sTask, True)
+        lCCTaskPanel.Location = mLoc
+        AddHandler lCCTaskPanel.NewTask, AddressOf HandleNewTask
+        AddHandler lCCTaskPanel.PercentChange, AddressOf RecalcPercent
+        AddHandler lCCTaskPanel.RemoveTask, AddressOf HandleRemoveTask
+        mPanel.Controls.Add(lCCTaskPanel)
+        mLoc.Y = mLoc.Y + lCCTaskPanel.Height
+
+        RecalcPercent()
+    End Sub
+
     Private Sub HandleNewTask(ByRef pTask As sTask)
         Dim lCCTaskPanel As ccTaskPanel
         Dim lNewTask As sTask
@@ -78,7 +105,7 @@ Public Class fTask
 
     End Sub
 
-    Private Sub mBtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mBtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mBtnCancel.Click
         Me.Close()
     End Sub
 

@@ -30,6 +30,33 @@ Public Class fWPSkillSet
 
     End Sub
 
+    ''' <summary>
+    ''' One panel per share of the stage, then a blank one for a new share, stacked from the top.
+    ''' </summary>
+    Public Sub InitSkillsets()
+        mLoc = New Point(0, 0)
+        Dim lPnl As ccWPSkillsetPanel
+        If Not mSkillsets.mSkillsets Is Nothing Then
+            For Each lWPSkill As sWorkProductSkillset In mSkillsets.mSkillsets
+                lPnl = New ccWPSkillsetPanel(mWPStage.mStage.TPProject, lWPSkill, False)
+                lPnl.Location = mLoc
+                AddHandler lPnl.NewTask, AddressOf HandleNewTask
+                AddHandler lPnl.PercentChange, AddressOf RecalcPercent
+                AddHandler lPnl.RemoveTask, AddressOf HandleRemoveTask
+                mPanel.Controls.Add(lPnl)
+                mLoc.Y += lPnl.Height
+            Next
+        End If
+        lPnl = New ccWPSkillsetPanel(mWPStage.mStage.TPProject, New sWorkProductSkillset, True)
+        lPnl.Location = mLoc
+        AddHandler lPnl.NewTask, AddressOf HandleNewTask
+        AddHandler lPnl.PercentChange, AddressOf RecalcPercent
+        AddHandler lPnl.RemoveTask, AddressOf HandleRemoveTask
+        mPanel.Controls.Add(lPnl)
+        mLoc.Y += lPnl.Height
+        RecalcPercent()
+    End Sub
+
     Private Sub HandleNewTask(ByRef pTask As sWorkProductSkillset)
         Me.mSkillsets.Add(pTask)
         Dim lNewPnl As New ccWPSkillsetPanel(mWPStage.mStage.TPProject, New sWorkProductSkillset, True)
@@ -79,7 +106,7 @@ Public Class fWPSkillSet
     Public Sub HandleRemoveTask(ByRef pWPSkill As sWorkProductSkillset)
         mSkillsets.Remove(pWPSkill)
         Dim lObj As Object
-        For Each lObj In mPanel.Controls
+        For Each lObj In New ArrayList(mPanel.Controls)
             If TypeOf (lObj) Is ccWPSkillsetPanel Then
                 ' Panels hidden by an earlier removal are disposed here, and visible ones are only
                 ' hidden.

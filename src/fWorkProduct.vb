@@ -78,6 +78,10 @@ Public Class fWorkProduct
 
         mCmbSkillset.SelectedItem = mWorkProduct.mDefaultSkillset
 
+        mTxtCustom1.Text = mWorkProduct.mCustom1
+        mTxtCustom2.Text = mWorkProduct.mCustom2
+        mTxtCustom3.Text = mWorkProduct.mCustom3
+
         Me.ResumeLayout(False)
     End Sub
 

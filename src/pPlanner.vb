@@ -118,6 +118,13 @@ Public Class pPlanner
         Width = pWid
     End Sub
 
+    Public Sub RemoveProgramsFromPanel()
+        For i As Integer = mPanel.Controls.Count - 1 To 0 Step -1
+            If TypeOf mPanel.Controls(i) Is ccProgramRow Then mPanel.Controls(i).Dispose()
+        Next
+        mPoint = New System.Drawing.Point(0, 0)
+    End Sub
+
     Public Sub Unload()
         RemoveProgramsFromPanel()
         mPlanner = Nothing

@@ -93,6 +93,7 @@ Public Class pProgram
     Public Sub HandleRemoveProject(ByRef pProject As sTPProject)
         mProgram.RemoveProject(pProject)
         Call RePopulatePanel()
+        Call UpdateTotals()
     End Sub
     Public Sub HandleSkillSetRemove(ByRef pSkillset As sSkillset)
         mProgram.RemoveSkillset(pSkillset)
@@ -121,6 +122,18 @@ Public Class pProgram
         Call RemoveProgramsFromPanel()
         Call RemoveSkillSetsFromPanel()
         Call PopulatePanel()
+    End Sub
+    Public Sub RemoveProgramsFromPanel()
+        For i As Integer = mPanel.Controls.Count - 1 To 0 Step -1
+            If TypeOf mPanel.Controls(i) Is ccProjectRow Then mPanel.Controls(i).Dispose()
+        Next
+        mPoint = New Point(0, 0)
+    End Sub
+    Public Sub RemoveSkillSetsFromPanel()
+        For i As Integer = mPanelSkill.Controls.Count - 1 To 0 Step -1
+            If TypeOf mPanelSkill.Controls(i) Is ccSkillsetMajorRow Then mPanelSkill.Controls(i).Dispose()
+        Next
+        mPointSkill = New Point(0, 0)
     End Sub
     Public Sub Unload()
         Call RemoveProgramsFromPanel()
@@ -175,7 +188,8 @@ Public Class pProgram
 
     Private Sub mLnkMergeSkillsets_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mLnkMergeSkillsets.LinkClicked
         Dim lfForm As New fSSMerge(mProgram.mSkillSets)
-        Call lfForm.ShowDialog()
+        ' The constructor closes the form when there is nothing to merge.
+        If Not lfForm.IsDisposed Then Call lfForm.ShowDialog()
         lfForm = Nothing
         Call RePopulatePanel()
         Call UpdateTotals()

@@ -54,6 +54,7 @@ Partial Public Class pProject
         Me.mLinkFixedCosts = New System.Windows.Forms.LinkLabel
         Me.mLinkFTE = New System.Windows.Forms.LinkLabel
         Me.mLinkWorkStream = New System.Windows.Forms.LinkLabel
+        Me.mLinkSkills = New System.Windows.Forms.LinkLabel
         Me.mBtnAdd = New System.Windows.Forms.Button
         Me.mBtnDelete = New System.Windows.Forms.Button
         Me.Button1 = New System.Windows.Forms.Button
@@ -267,6 +268,7 @@ Partial Public Class pProject
         Me.mPanelMenu.Controls.Add(Me.mLinkFixedCosts)
         Me.mPanelMenu.Controls.Add(Me.mLinkFTE)
         Me.mPanelMenu.Controls.Add(Me.mLinkWorkStream)
+        Me.mPanelMenu.Controls.Add(Me.mLinkSkills)
         Me.mPanelMenu.Location = New System.Drawing.Point(0, 112)
         Me.mPanelMenu.Name = "mPanelMenu"
         Me.mPanelMenu.Size = New System.Drawing.Size(256, 480)
@@ -462,6 +464,21 @@ Partial Public Class pProject
         Me.mLinkWorkStream.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.mLinkWorkStream.VisitedLinkColor = System.Drawing.Color.DarkRed
         '
+        'mLinkSkills
+        '
+        Me.mLinkSkills.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.mLinkSkills.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.mLinkSkills.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.mLinkSkills.LinkColor = System.Drawing.Color.DarkRed
+        Me.mLinkSkills.Location = New System.Drawing.Point(16, 376)
+        Me.mLinkSkills.Name = "mLinkSkills"
+        Me.mLinkSkills.Size = New System.Drawing.Size(232, 23)
+        Me.mLinkSkills.TabIndex = 34
+        Me.mLinkSkills.TabStop = True
+        Me.mLinkSkills.Text = "Skill Sets"
+        Me.mLinkSkills.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.mLinkSkills.VisitedLinkColor = System.Drawing.Color.DarkRed
+        '
         'mBtnAdd
         '
         Me.mBtnAdd.FlatStyle = System.Windows.Forms.FlatStyle.Flat
@@ -541,6 +558,7 @@ Partial Public Class pProject
     Friend WithEvents mLinkFixedCosts As System.Windows.Forms.LinkLabel
     Friend WithEvents mLinkFTE As System.Windows.Forms.LinkLabel
     Friend WithEvents mLinkWorkStream As System.Windows.Forms.LinkLabel
+    Friend WithEvents mLinkSkills As System.Windows.Forms.LinkLabel
     Friend WithEvents mPanelBox As System.Windows.Forms.Panel
     Friend WithEvents mBtnAdd As System.Windows.Forms.Button
     Friend WithEvents mBtnDelete As System.Windows.Forms.Button

@@ -367,7 +367,7 @@ Partial Public Class pProject
         LoadBox(sTPConst.BoxType.STAGE)
     End Sub
 
-    Private Sub mLinkSkills_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub mLinkSkills_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mLinkSkills.LinkClicked
         LoadBox(sTPConst.BoxType.SKILLSET)
     End Sub
 

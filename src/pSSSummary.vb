@@ -15,6 +15,12 @@ Public Class pSSSummary
         mFont = mLblNormal.Font
     End Sub
 
+    Public Sub Unload()
+        For i As Integer = mPanel.Controls.Count - 1 To 0 Step -1
+            mPanel.Controls(i).Dispose()
+        Next
+    End Sub
+
     Public Sub Close() Implements ITPPanel.Close
 
     End Sub

@@ -31,9 +31,11 @@ Public Class sCydetecPlanner
         eTP.SetAttribute("Version", Version)
         eTP = CType(oXML.AppendChild(eTP), XmlElement)
         Dim pProgram As sTPProgram
-        For Each pProgram In mPrograms
-            pProgram.Save(oXML, eTP)
-        Next
+        If mPrograms IsNot Nothing Then
+            For Each pProgram In mPrograms
+                pProgram.Save(oXML, eTP)
+            Next
+        End If
 
         oXML.Save(sPath)
         eDeclarationVersion = Nothing

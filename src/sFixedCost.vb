@@ -177,7 +177,8 @@ Public Class sFixedCost
     End Sub
     ''' <summary>
     ''' Replaces all entries with those read from the child elements. A child whose StageID matches
-    ''' no project stage is skipped, which leaves the trailing slots Nothing.
+    ''' no project stage is skipped. The array is then cut to the entries read, so stages missing
+    ''' from the XML are added by the lookups on first use.
     ''' </summary>
     Public Sub Load(ByRef pNode As System.Xml.XmlElement)
         Dim xStage As System.Xml.XmlElement
@@ -194,6 +195,7 @@ Public Class sFixedCost
                 End If
             Next
         End If
+        ReDim Preserve m_FixedCostStage(mIndex - 1)
     End Sub
     Public Sub Save(ByRef pXMLChild As System.Xml.XmlElement)
     End Sub

@@ -175,7 +175,8 @@ Public Class sProjectPartner
 
 	''' <summary>
 	''' Replaces the pre-filled entries with those in the XML. The array is sized to the ordered
-	''' stage count before any child is read.
+	''' stage count before any child is read, then cut to the entries read, so stages missing from
+	''' the XML are added by the lookups on first use.
 	''' </summary>
 	Public Sub Load(ByRef pNode As XmlElement)
 
@@ -209,6 +210,7 @@ Public Class sProjectPartner
                 End If
             Next xNode
         End If
+        ReDim Preserve mProjectPartnerStage(lIndex - 1)
     End Sub
     ''' <summary>
     ''' Orders by Name, which is what Array.Sort in sProjectPartners.Reorder relies on. Any other

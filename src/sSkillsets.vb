@@ -313,12 +313,12 @@ Public Class sSkillsets
             Next
         End If
 
-        ' Types are written only inside Skillsets, the layout Load(XmlElement) reads, so with no
-        ' skill sets neither is saved.
+        ' Types are written inside Skillsets, the layout Load(XmlElement) reads; the element is
+        ' written even with no skill sets, since Load needs it.
+        oSkillsetsElement = oXML.CreateElement("Skillsets")
+        oElement.AppendChild(oSkillsetsElement)
+        If oParentSTSElement IsNot Nothing Then oSkillsetsElement.AppendChild(oParentSTSElement)
         If Not Me.Skillsets Is Nothing Then
-            oSkillsetsElement = oXML.CreateElement("Skillsets")
-            oElement.AppendChild(oSkillsetsElement)
-            oSkillsetsElement.AppendChild(oParentSTSElement)
             For x = 0 To UBound(Me.Skillsets, 1)
 
                 oSTSElement = oXML.CreateElement("Skillset")

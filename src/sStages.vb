@@ -27,7 +27,7 @@ Public Class sStages
     ReadOnly Property Count() As Integer
         Get
             If m_Stages IsNot Nothing Then
-                Return m_Stages.Length + 1
+                Return m_Stages.Length
             End If
             Return 0
         End Get

@@ -95,7 +95,7 @@ Public Class sWSStages
     ''' the collection grows on lookups.
     ''' </summary>
     Private Function Find(ByVal w As Integer, ByVal s As Integer) As sWSStage
-        If UBound(WSStages) > 0 Then
+        If UBound(WSStages) >= 0 Then
             For N As Integer = 0 To UBound(WSStages)
                 If WSStages(N).WorkstreamID = w And WSStages(N).StageID = s Then
                     Return WSStages(N)
@@ -149,7 +149,7 @@ Public Class sWSStages
     ''' collection as a side effect. With no stages the result is empty.
     ''' </summary>
     Function GetWSStage(ByVal pWorkstreamID As Integer) As sWSStage()
-        Dim pWSStages(WSStages.Length) As sWSStage
+        Dim pWSStages(TPProject.Stages.Count) As sWSStage
         Dim I As Integer
         Dim pWSStage As sWSStage
         If TPProject.Stages.Count > 0 Then
@@ -162,8 +162,34 @@ Public Class sWSStages
         ReDim Preserve pWSStages(I - 1)
         Return pWSStages
     End Function
+    ''' <summary>
+    ''' Drops the pairings, with their tasks, of a workstream that is being deleted.
+    ''' </summary>
     Sub Delete(ByRef pWS As sWorkstream)
+        Dim pWSStage(WSStages.Length) As sWSStage
+        Dim I As Integer = 0
+        For Each pWss As sWSStage In WSStages
+            If Not pWss.WorkstreamID = pWS.ID Then
+                pWSStage(I) = pWss
+                I += 1
+            End If
+        Next
+        ReDim Preserve pWSStage(I - 1)
+        WSStages = pWSStage
     End Sub
+    ''' <summary>
+    ''' Drops the pairings, with their tasks, of a stage that is being deleted.
+    ''' </summary>
     Sub Delete(ByRef pStage As sStage)
+        Dim pWSStage(WSStages.Length) As sWSStage
+        Dim I As Integer = 0
+        For Each pWss As sWSStage In WSStages
+            If Not pWss.StageID = pStage.ID Then
+                pWSStage(I) = pWss
+                I += 1
+            End If
+        Next
+        ReDim Preserve pWSStage(I - 1)
+        WSStages = pWSStage
     End Sub
 End Class

@@ -50,7 +50,7 @@ Public Class sWorkstreams
             End Try
 
             Try
-                pWorkstream.mDefaultModelVar = sModelVar.Load(oElement, m_Workstreams(i))
+                pWorkstream.mDefaultModelVar = sModelVar.Load(If(oElement.SelectSingleNode("DefaultModelVar/ModelVar"), oElement), m_Workstreams(i))
             Catch
                 pWorkstream.mDefaultModelVar = Nothing
                 MsgBox("Error Loading Default Model Variable.")
@@ -140,7 +140,7 @@ Public Class sWorkstreams
             End Try
 
             Try
-                pWorkstream.mDefaultModelVar = sModelVar.Load(xElement, m_Workstreams(i))
+                pWorkstream.mDefaultModelVar = sModelVar.Load(If(xElement.SelectSingleNode("DefaultModelVar/ModelVar"), xElement), m_Workstreams(i))
             Catch
                 pWorkstream.mDefaultModelVar = Nothing
                 MsgBox("Error Loading Default Model Variable.")
@@ -347,7 +347,7 @@ Public Class sWorkstreams
 
     Public Sub Delete(ByRef pWorkstream As sWorkstream)
 
-        Dim pWorkstreams() As sWorkstream = Nothing
+        Dim pWorkstreams(-1) As sWorkstream
         Dim pDelete As sWorkstream = Nothing
 
         Dim i As Integer = 0
@@ -372,8 +372,8 @@ Public Class sWorkstreams
             Next
         End If
 
-        ' When every item matched, pWorkstreams is still Nothing, so the collection becomes
-        ' Nothing rather than an empty array.
+        ' When every item matched, pWorkstreams is still empty, so the collection becomes an
+        ' empty array, as Load leaves it for a file with no workstreams.
         m_Workstreams = pWorkstreams
         Me.ReOrder()
 
