@@ -168,7 +168,7 @@ Public Class sSkillsets
             End With
         Next
         ' AddSkillset appends without sorting, so name order is restored here.
-        Array.Sort(m_Skillsets)
+        If m_Skillsets IsNot Nothing Then Array.Sort(m_Skillsets)
     End Sub
 
 
