@@ -87,6 +87,8 @@ Public Class ccStageBox
     Public Sub ReloadBox()
         mStages.RecalcDates()
         MyInit(mStages)
+        ' A new order, a deletion or an addition moves the project's dates.
+        RaiseEvent CostChange()
     End Sub
     Public Sub RefreshBox() Implements ITPFrameBox.RefreshBox
         If Not mStages Is Nothing And Not mPanel Is Nothing Then
@@ -121,7 +123,8 @@ Public Class ccStageBox
             End If
         Next
 
-        ' CostChange fires only when a checked row was deleted, but the box reloads either way.
+        ' CostChange fires here only when a checked row was deleted; ReloadBox raises it again
+        ' once the dates are recalculated.
         If myChanged Then
             RaiseEvent CostChange()
         End If
@@ -132,6 +135,9 @@ Public Class ccStageBox
         Dim myStageEdit As New fStageEdit(mStages, Nothing)
         ' Blocks until the edit form closes; the box reloads whether or not a stage was added.
         myStageEdit.ShowDialog()
+        ' A dialog is not disposed when it closes; left to the finalizer, Mono's Form.Dispose
+        ' lays out its owner off the UI thread and the program dies.
+        myStageEdit.Dispose()
         ReloadBox()
     End Sub
 

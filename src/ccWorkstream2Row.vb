@@ -224,6 +224,9 @@ Public Class ccWorkstream2Row
     End Sub
 
     Private Sub HandleRowExit()
+        ' Changing the border moves the bars' windows, which sends a leave while the pointer is
+        ' still over the row; that one is ignored, or leave and enter would follow each other.
+        If mPanelRow.Bounds.Contains(PointToClient(MousePosition)) Then Exit Sub
         mPanelRow.BorderStyle = BorderStyle.FixedSingle
     End Sub
 

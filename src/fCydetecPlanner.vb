@@ -408,7 +408,7 @@ Public Class fCydetecPlanner
         pXEl.AppendChild(pXDoc.CreateTextNode(Application.UserAppDataPath))
         pXNewEl.AppendChild(pXEl)
 
-        pXDoc.Save(Application.StartupPath & "\DiagFile.txt")
+        pXDoc.Save(IO.Path.Combine(Application.StartupPath, "DiagFile.txt"))
 
     End Sub
 
@@ -439,10 +439,10 @@ Public Class fCydetecPlanner
     End Sub
 
     ''' <summary>
-    ''' Purchase visibility is rechecked each time the Help menu is clicked, so a registration made
+    ''' Purchase visibility is rechecked each time the Help menu opens, so a registration made
     ''' while the program runs hides it.
     ''' </summary>
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Popup
         If Not sLicense.Registered Then
             Me.MenuItemPurchase.Visible = True
         Else

@@ -641,7 +641,7 @@ Public Class sExport
                                     Task_Table.Cells(iRow, iResourceNameCol) = xWorkProduct.mDefaultSkillset.Name
 
                                     xWorkProductStage = xWorkProduct.GetWorkProductStage(xStage)
-                                    Task_Table.Cells(iRow, iWorkCol) = FormatNumber(xWorkProductStage.Hours * xTask.mPercent, 2)
+                                    Task_Table.Cells(iRow, iWorkCol) = FormatNumber(xWorkProductStage.Hours, 2)
                                     iRow = iRow + 1
                                     jRow = jRow + 1
 

@@ -58,7 +58,9 @@ Public Class sStages
     End Property
 
     Function Duration() As Double
-        Dim Total As Int64, Stage As sStage
+        Dim Total As Double, Stage As sStage
+        ' Deleting the last stage leaves no array.
+        If Stages Is Nothing Then Return 0
         For Each Stage In Stages
             Total += Stage.Duration
         Next

@@ -114,6 +114,8 @@ Public Class sWorkProduct
             Next
             DefaultSkillset = Nothing
         End If
+        ' Slots the file left unfilled are dropped, so GetWorkProductStage adds those stages.
+        ReDim Preserve Me.mWPStage(c - 1)
 
     End Sub
 
