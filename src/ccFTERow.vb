@@ -60,6 +60,7 @@ Public Class ccFTERow
         Dim lMove As New fMove(Me.mFTE.mFTEs.mTPProject, Me.mFTE, Nothing)
         ' The dialog is modal, so the FTE box reloads only after the dialog closes.
         lMove.ShowDialog()
+        lMove.Dispose()
 
         Dim lProject As pProject
         ' If the project panel can't be reached, the error is shown and the reload is skipped.

@@ -132,6 +132,7 @@ Public Class ccFTEWSBox
             'add a skillset here
             Dim lForm As New fFTE(mTPProject, mWorkstream)
             lForm.ShowDialog() 'show the form
+            lForm.Dispose()
             If lForm.mItemAdded Then 'if we added one
                 Dim lFTERow As New ccFTEWSRow(mTPProject, lForm.mFTE) 'create a new row
                 AddHandler lFTERow.RowChange, AddressOf HandleRowChange

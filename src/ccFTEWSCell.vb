@@ -70,6 +70,7 @@ Public Class ccFTEWSCell
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim lForm As New fTask(mFTEStage.mFTE.mFTEs.mTPProject, mFTEStage)
         lForm.ShowDialog()
+        lForm.Dispose()
     End Sub
 
     Public Event CostChange()

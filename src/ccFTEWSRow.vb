@@ -93,6 +93,7 @@ Public Class ccFTEWSRow
         ' The dialog works on this same mFTE, so the label text is rebuilt after it closes.
         Dim wFTE As New fFTE(mTPProject, mFTE.mWorkstream, mFTE)
         wFTE.ShowDialog()
+        wFTE.Dispose()
         Me.Refresh()
         RaiseEvent RowChange()
     End Sub
@@ -112,6 +113,7 @@ Public Class ccFTEWSRow
     Private Sub mLinkMove_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mLinkMove.LinkClicked
         Dim wFrm As New fMove(mTPProject, mFTE, Nothing)
         wFrm.ShowDialog()
+        wFrm.Dispose()
         Dim wPanel As pProject
         ' Only a row hosted in fCydetecPlanner can reach the project panel. Elsewhere the error is
         ' shown and the workplan is not reloaded.

@@ -228,6 +228,7 @@ Public Class ccWorkProductWSBox
 
             mFWorkProduct = New fWorkProduct(mTPProject, mWorkstream)
             mFWorkProduct.ShowDialog()
+            mFWorkProduct.Dispose()
 
             'If the window returns an added Then we want to refresh the list and select the added item
             If mFWorkProduct.mItemAdded Then

@@ -126,6 +126,7 @@ Public Class ccWorkProductWSCell
         ' ShowDialog blocks until the dialog closes, so Refresh then shows the skill set picked
         ' there.
         tF.ShowDialog()
+        tF.Dispose()
         tF = Nothing
         Refresh()
         RaiseEvent SkillsetChange()

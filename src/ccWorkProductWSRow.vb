@@ -120,6 +120,7 @@ Public Class ccWorkProductWSRow
         ' Start the pop-up form
         Dim mForm As fWorkProduct = New fWorkProduct(mTPProject, mWorkProduct.mWorkstream, mWorkProduct)
         mForm.ShowDialog()
+        mForm.Dispose()
         ' The dialog may have edited the work product, so the combo boxes, cells and total are
         ' reloaded afterwards.
         Me.Refresh()
@@ -172,6 +173,7 @@ Public Class ccWorkProductWSRow
         Dim tFTE As sFTE = Nothing
         Dim fMove As New fMove(mTPProject, tFTE, mWorkProduct)
         fMove.ShowDialog()
+        fMove.Dispose()
 
         ' Refresh the detail panel
         Dim panelProject As pProject

@@ -96,6 +96,7 @@ Public Class ccWorkProductWSRowHead
             vBtn = sender
             vfTask = New fTask(mTPProject, mTPProject.WSStages.GetWSStage(mWorkstream.ID, vBtn.Name))
             vfTask.ShowDialog()
+            vfTask.Dispose()
         End If
     End Sub
 End Class

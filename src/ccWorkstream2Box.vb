@@ -108,6 +108,7 @@ Public Class ccWorkstream2Box
         Dim x As New fWorkstreamEdit(Me.mTPProject.Workstreams, Nothing)
         ' The dialog is modal, so rows are laid out only after it closes.
         x.ShowDialog()
+        x.Dispose()
         PositionControls()
     End Sub
 

@@ -4,7 +4,7 @@ Public NotInheritable Class fAboutTP
     ''' Shows the version as the splash screen formats it, and the licence state.
     ''' </summary>
     Private Sub fAboutTP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        mLblTitle.Text = My.Application.Info.Title
+        mLblTitle.Text = sTPConst.AppName
         Version.Text = System.String.Format(Version.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor)
 
         If sLicense.Registered Then

@@ -347,6 +347,7 @@ Public Class fCydetecPlanner
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Dim pAbout As New fAboutTP
         pAbout.ShowDialog()
+        pAbout.Dispose()
     End Sub
 
     ''' <summary>

@@ -96,6 +96,7 @@ Public Class pPlanner
         ' ShowDialog blocks until the dialog closes, and the rows are rebuilt whatever the dialog
         ' result.
         nAdd.ShowDialog()
+        nAdd.Dispose()
         'Call to RePopulatePanel
         RePopulatePanel()
     End Sub

@@ -102,6 +102,7 @@ Public Class pProgram
     Public Sub HandleSkillsetClick(ByRef pSkillset As sSkillset)
         Dim lfForm As New fSkillsetAdd(mProgram.mSkillSets, pSkillset)
         Call lfForm.ShowDialog()
+        lfForm.Dispose()
         lfForm = Nothing
         ' The totals are refreshed because editing a skill set can change the program cost.
         Call UpdateTotals()
@@ -111,6 +112,7 @@ Public Class pProgram
     Private Sub mAddProgram_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mAddProgram.LinkClicked
         Dim lfForm As New fProjectAdd(mProgram)
         lfForm.ShowDialog()
+        lfForm.Dispose()
         Call RePopulatePanel()
         Call UpdateTotals()
     End Sub
@@ -167,6 +169,7 @@ Public Class pProgram
     Private Sub mAddSkillSet_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mAddSkillSet.LinkClicked
         Dim lfForm As New fSkillsetAdd(mProgram.mSkillSets, Nothing)
         Call lfForm.ShowDialog()
+        lfForm.Dispose()
         lfForm = Nothing
         Call RePopulatePanel()
     End Sub
@@ -182,6 +185,7 @@ Public Class pProgram
 
         lfForm = New fSSTypes(mProgram.mSkillSets)
         Call lfForm.ShowDialog()
+        lfForm.Dispose()
         lfForm = Nothing
         Call RePopulatePanel()
     End Sub
@@ -190,6 +194,7 @@ Public Class pProgram
         Dim lfForm As New fSSMerge(mProgram.mSkillSets)
         ' The constructor closes the form when there is nothing to merge.
         If Not lfForm.IsDisposed Then Call lfForm.ShowDialog()
+        lfForm.Dispose()
         lfForm = Nothing
         Call RePopulatePanel()
         Call UpdateTotals()
@@ -199,6 +204,7 @@ Public Class pProgram
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim lfForm As New fProgramAdd(mProgram)
         lfForm.ShowDialog()
+        lfForm.Dispose()
         lfForm = Nothing
         ' Only the header labels are refreshed, since editing the program leaves its project and
         ' skill-set rows as they are.

@@ -441,6 +441,7 @@ Partial Public Class pProject
         frm.Location = New Point(System.Windows.Forms.Control.MousePosition.X, System.Windows.Forms.Control.MousePosition.Y)
 
         frm.ShowDialog()
+        frm.Dispose()
         ' The labels are refreshed however the dialog was closed, so details changed in it show at
         ' once.
         PrintDetailsPanel()
