@@ -94,6 +94,7 @@ Public Class ccFixedCostBox
         aFixedCostAdd = New fFixedCostAdd(TPProject.FixedCosts, Nothing)
 
         Call aFixedCostAdd.ShowDialog(Me)
+        aFixedCostAdd.Dispose()
 
         ' A cancelled dialog adds no row.
         If aFixedCostAdd.mItemAdded = True Then

@@ -94,6 +94,7 @@ Public Class ccFixedCostRow
     Private Sub mFixedCostLabel_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mFixedCostLabel.LinkClicked
         Dim lFixedCostAdd As New fFixedCostAdd(mFixedCost.FixedCosts, mFixedCost)
         lFixedCostAdd.ShowDialog(Me)
+        lFixedCostAdd.Dispose()
         mFixedCostLabel.Text = mFixedCost.Name
         RaiseEvent NameChange()
     End Sub

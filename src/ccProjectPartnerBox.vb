@@ -86,6 +86,7 @@ Public Class ccProjectPartnerBox
         Dim fPP As New fProjectPartner(aProjectPartners, Nothing)
 
         fPP.ShowDialog(Me)
+        fPP.Dispose()
 
     End Sub
 #End Region

@@ -150,6 +150,7 @@ Public Class ccProjectPartnerRow
     Private Sub ProjectPartnerEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Dim lPartnerEdit As New fProjectPartner(mProjectPartner.mProjectPartners, mProjectPartner)
         lPartnerEdit.ShowDialog(Me)
+        lPartnerEdit.Dispose()
         Me.Refresh()
 
     End Sub
@@ -157,6 +158,7 @@ Public Class ccProjectPartnerRow
     Private Sub mProjectPartnerLabel_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mProjectPartnerLabel.LinkClicked
         Dim lPartnerEdit As New fProjectPartner(mProjectPartner.mProjectPartners, mProjectPartner)
         lPartnerEdit.ShowDialog(Me)
+        lPartnerEdit.Dispose()
         Me.Refresh()
         ' The dialog may have changed the name, rate or skillset, so listeners are told the row
         ' changed.
@@ -237,6 +239,7 @@ Public Class ccProjectPartnerRow
             Dim lButton = CType(sender, Button)
             Dim lTaskEdit As New fTask(mProjectPartner.mProjectPartners.mTPProject, mProjectPartner.GetProjectPartnerStageByID(CInt(lButton.Name)))
             lTaskEdit.ShowDialog()
+            lTaskEdit.Dispose()
         End If
     End Sub
 

@@ -93,6 +93,7 @@ Public Class ccSkillsetBox
         ' The dialog's result is not checked, so the box is always rebuilt afterwards.
         lfrmSkillsetAdd = New fSkillsetAdd(TPProject.Skillsets, Nothing)
         lfrmSkillsetAdd.ShowDialog(Me)
+        lfrmSkillsetAdd.Dispose()
         RefreshBox()
     End Sub
     Public Sub Delete() Implements ITPFrameBox.Delete
@@ -126,6 +127,7 @@ Public Class ccSkillsetBox
         ' Type changes can alter what every row shows, so the whole box is rebuilt.
         lfrmSSTypes = New fSSTypes(m_TPProject.Skillsets)
         lfrmSSTypes.ShowDialog()
+        lfrmSSTypes.Dispose()
         lfrmSSTypes = Nothing
         RefreshBox()
     End Sub

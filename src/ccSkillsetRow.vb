@@ -50,6 +50,7 @@ Public Class ccSkillsetRow
     Private Sub mLnkSkillsetName_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles mLnkSkillsetName.LinkClicked
         Dim lfrmSkillsetAdd As New fSkillsetAdd(mSkillset.Skillsets, mSkillset)
         lfrmSkillsetAdd.ShowDialog(Me)
+        lfrmSkillsetAdd.Dispose()
         UpdateLabels()
         RaiseEvent SkillsetChange()
     End Sub

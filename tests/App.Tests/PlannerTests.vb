@@ -238,6 +238,42 @@ Public Class PlannerTests
     End Sub
 
     <Fact>
+    Public Sub EachProjectLinkOpensItsBoxWithTheProjectsItems()
+        IO.Directory.CreateDirectory(Path.Combine(Application.StartupPath, "images"))
+        IO.File.Copy(Path.Combine("images", "task.gif"), Path.Combine(Application.StartupPath, "images", "task.gif"), True)
+        Dim lProgram As sTPProgram = MakeProgram(New sCydetecPlanner, "Alpha")
+        Dim lProject As sTPProject = lProgram.mProjects(0)
+        Dim lPanel As New pProject(lProject)
+        lPanel.LoadProject(lProject)
+        Dim lTeam As sWorkstream = lProject.Workstreams.Workstreams(0)
+        Dim lDocs As sWorkstream = lProject.Workstreams.Workstreams(1)
+        Dim lBoxes As New Dictionary(Of Type, Object()) From {
+            {GetType(ccWorkstream2Box), {sTPConst.BoxType.WORKSTREAM, Nothing, "Docs"}},
+            {GetType(ccStageBox), {sTPConst.BoxType.STAGE, Nothing, "Build"}},
+            {GetType(ccFTEBox), {sTPConst.BoxType.FTE, Nothing, "Lead"}},
+            {GetType(ccFTEWSBox), {sTPConst.BoxType.FTE, lTeam, "Lead"}},
+            {GetType(ccWorkProductWSBox), {sTPConst.BoxType.WORKPRODUCT, lDocs, "Spec"}},
+            {GetType(ccFixedCostBox), {sTPConst.BoxType.FIXEDCOST, Nothing, "Licences"}},
+            {GetType(ccSkillsetBox), {sTPConst.BoxType.SKILLSET, Nothing, "Alpha dev"}},
+            {GetType(ccModelVarBox), {sTPConst.BoxType.MODELVARS, Nothing, "Docs"}},
+            {GetType(ccProjectPartnerBox), {sTPConst.BoxType.PROJECTPARTNER, Nothing, "Acme"}},
+            {GetType(ccReport1Box), {sTPConst.BoxType.REPORT1, Nothing, "Build"}},
+            {GetType(ccReport3Box), {sTPConst.BoxType.REPORT3, Nothing, "Alpha dev"}},
+            {GetType(ccReport4Box), {sTPConst.BoxType.REPORT4, Nothing, "Alpha dev"}},
+            {GetType(ccReport5Box), {sTPConst.BoxType.REPORT5, Nothing, "Acme"}}}
+        For Each lEach As KeyValuePair(Of Type, Object()) In lBoxes
+            lPanel.LoadBox(lEach.Value(0), lEach.Value(1))
+            Dim lBox As Control = lPanel.mPanelBox.Controls(lPanel.mPanelBox.Controls.Count - 1)
+            Assert.IsType(lEach.Key, lBox)
+            Assert.Contains(CStr(lEach.Value(2)), String.Join("|", Texts(lBox)))
+        Next
+    End Sub
+
+    Private Shared Function Texts(ByVal pControl As Control) As IEnumerable(Of String)
+        Return pControl.Controls.Cast(Of Control).SelectMany(Function(c) {c.Text}.Concat(Texts(c)))
+    End Function
+
+    <Fact>
     Public Sub BackAndForwardShowEarlierBoxes()
         Dim lForm As New fCydetecPlanner
         lForm.OpenNew()
