@@ -21,6 +21,7 @@ Partial Class fWPSkillSet
     'Do not modify it using the code editor.
     Friend WithEvents mLblWorkStream As System.Windows.Forms.Label
     Friend WithEvents mBtnSave As System.Windows.Forms.Button
+    Friend WithEvents mBtnCancel As System.Windows.Forms.Button
     Friend WithEvents mTxtTotalPercent As System.Windows.Forms.TextBox
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -34,6 +35,7 @@ Partial Class fWPSkillSet
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.mBtnSave = New System.Windows.Forms.Button()
+        Me.mBtnCancel = New System.Windows.Forms.Button()
         Me.mTxtTotalPercent = New System.Windows.Forms.TextBox()
         Me.mLblWP = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -123,6 +125,15 @@ Partial Class fWPSkillSet
         Me.mBtnSave.TabIndex = 5
         Me.mBtnSave.Text = "OK"
         '
+        'mBtnCancel
+        '
+        Me.mBtnCancel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.mBtnCancel.Location = New System.Drawing.Point(328, 288)
+        Me.mBtnCancel.Name = "mBtnCancel"
+        Me.mBtnCancel.Size = New System.Drawing.Size(96, 23)
+        Me.mBtnCancel.TabIndex = 6
+        Me.mBtnCancel.Text = "Cancel"
+        '
         'mTxtTotalPercent
         '
         Me.mTxtTotalPercent.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -156,6 +167,7 @@ Partial Class fWPSkillSet
         'fWPSkillSet
         '
         Me.AcceptButton = Me.mBtnSave
+        Me.CancelButton = Me.mBtnCancel
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
         Me.BackColor = System.Drawing.Color.Wheat
@@ -165,6 +177,7 @@ Partial Class fWPSkillSet
         Me.Controls.Add(Me.mLblWP)
         Me.Controls.Add(Me.mTxtTotalPercent)
         Me.Controls.Add(Me.mBtnSave)
+        Me.Controls.Add(Me.mBtnCancel)
         Me.Controls.Add(Me.mPanel)
         Me.Controls.Add(Me.mLblPercetn)
         Me.Controls.Add(Me.mLblWorkStream)

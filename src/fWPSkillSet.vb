@@ -70,7 +70,7 @@ Public Class fWPSkillSet
         lNewPnl = Nothing
     End Sub
 
-    Private Sub mBtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mBtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mBtnCancel.Click
         Me.Close()
     End Sub
 
