@@ -125,11 +125,9 @@ Partial Public Class ccStageSlider
     End Sub
 
     Public Sub HandleSlideEndMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles mLabelDuration.MouseEnter
-        mLabelDuration.Cursor = Cursors.Hand
     End Sub
 
     Public Sub HandleSlideEndMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles mLabelDuration.MouseLeave
-        mLabelDuration.Cursor = Cursors.Default
     End Sub
 
     Public Sub HandleTitleMouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles mLabelTitle.MouseEnter
