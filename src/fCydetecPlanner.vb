@@ -277,7 +277,7 @@ Public Class fCydetecPlanner
     End Sub
 
     Private Sub mBtnProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnProject.Click
-        Me.HandlePanelChange(ITPPanel.PanelType.PROJECT, Nothing)
+        Me.HandlePanelChange(ITPPanel.PanelType.PROGRAM, Nothing)
     End Sub
 
 

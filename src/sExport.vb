@@ -113,8 +113,8 @@ Public Class sExport
 
             .Cells(2, 1) = "Stage"
             .Cells(2, 2) = "Work Stream"
-            .Cells(2, 3) = "(Work Product)"
-            .Cells(2, 4) = "Task"
+            .Cells(2, 3) = "Task"
+            .Cells(2, 4) = "(Work Product)"
             .Cells(2, iCol1) = "Start Date"
             .Cells(2, iCol2) = "End Date"
             .Cells(2, iCol5) = "Resource"

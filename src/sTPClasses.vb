@@ -325,7 +325,7 @@ Public Class sHistory
                 mListBox(mListBox.Length - 1) = pBox
                 mListWS(mListWS.Length - 1) = pWorkstream
                 mCurrent = mListBox.Length - 1
-                mEnableBack = True
+                CheckEnabled()
             End If
         End If
     End Sub
@@ -337,29 +337,43 @@ Public Class sHistory
         Return mListWS(mCurrent)
     End Function
 
+    'Back and Forward step only onto boxes. A NONE entry marks a visit's arrival; the box
+    'shown there is the one recorded just before it.
     Public Sub GoBack()
-        If mCurrent >= 1 Then
-            mCurrent = mCurrent - 1
+        If Previous() >= 0 Then
+            mCurrent = Previous()
         End If
         CheckEnabled()
     End Sub
     Public Sub GoForward()
-        If mCurrent < mListBox.Length - 1 Then
-            mCurrent = mCurrent + 1
+        If NextBox(mCurrent + 1, 1) >= 0 Then
+            mCurrent = NextBox(mCurrent + 1, 1)
         End If
         CheckEnabled()
     End Sub
     Public Sub CheckEnabled()
-        If mCurrent >= mListBox.Length - 1 Then
+        If NextBox(mCurrent + 1, 1) < 0 Then
             mEnableForward = False
         Else
             mEnableForward = True
         End If
 
-        If mCurrent <= 0 Then
+        If Previous() < 0 Then
             mEnableBack = False
         Else
             mEnableBack = True
         End If
     End Sub
+    'The box before the one shown, or -1
+    Private Function Previous() As Integer
+        Return NextBox(NextBox(mCurrent, -1) - 1, -1)
+    End Function
+    'The first entry from pFrom, stepping by pStep, that is a box rather than NONE, or -1
+    Private Function NextBox(ByVal pFrom As Integer, ByVal pStep As Integer) As Integer
+        Do While pFrom >= 0 AndAlso pFrom < mListBox.Length
+            If mListBox(pFrom) <> sTPConst.BoxType.NONE Then Return pFrom
+            pFrom += pStep
+        Loop
+        Return -1
+    End Function
 End Class

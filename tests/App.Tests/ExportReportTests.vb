@@ -122,6 +122,9 @@ Public Class ExportReportTests
         Dim lCode As sTask = lStage.mTasks.mTasks(0)
 
         Dim lSheet = Exported(Sub() lForm.mExportExcel.PerformClick())("Sheet1")
+        ' Each header stands over its column: tasks in the third, work products in the fourth.
+        Assert.Equal({"Stage", "Work Stream", "Task", "(Work Product)"}, Row(lSheet, 0, "Stage").Take(4))
+        Assert.Contains(lSheet, Function(r) r.Length > 3 AndAlso r(3) = "Guide")
         Assert.Equal({"Dev", CStr(lLead.Hours(lStage, lCode))}, Row(lSheet, 2, "Code").Skip(6))
 
         Dim lBook = Exported(Sub() lForm.mExportProject.PerformClick())

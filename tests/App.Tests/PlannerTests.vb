@@ -23,15 +23,15 @@ Public Class PlannerTests
     Friend Shared Function MakeProgram(ByVal pPlanner As sCydetecPlanner, ByVal pName As String) As sTPProgram
         Dim lProgram As New sTPProgram(pName, pName & " work", pPlanner)
         pPlanner.AddProgram(lProgram)
+        ' The skill set comes first, with the default types fSkillsetAdd makes.
+        lProgram.mSkillSets.mSSTypes.CreateDefaultTypes()
+        Dim lSkill As sSkillset = lProgram.mSkillSets.NewSkillset(pName & " dev", 100, 0.2, "", 1)
+        lSkill.mType = lProgram.mSkillSets.mSSTypes.GetTypeByID("internal")
         Dim lAdd As New fProjectAdd(lProgram)
         lAdd.mTxtName.Text = pName & " project"
         lAdd.mTxtTemplate.Text = Template
         Click(lAdd.mBtnSave)
         Dim lProject As sTPProject = lProgram.mProjects(0)
-
-        lProgram.mSkillSets.mSSTypes.GetNewType("Internal")
-        Dim lSkill As sSkillset = lProgram.mSkillSets.NewSkillset(pName & " dev", 100, 0.2, "", 1)
-        lSkill.mType = lProgram.mSkillSets.mSSTypes.mTypes(0)
 
         Dim lStage As New sStage("Build", lProject.Stages)
         lStage.Duration = 2
@@ -134,10 +134,12 @@ Public Class PlannerTests
         Assert.Single(lForm.mPanelProgram.mPanel.Controls.OfType(Of ccProjectRow))
         Assert.Single(lForm.mPanelProgram.mPanelSkill.Controls.OfType(Of ccSkillsetMajorRow))
 
-        ' A second project, then removing the first: rows restack and the totals follow.
+        ' A second project, then removing the first: rows restack and the totals follow. The
+        ' template's skill set types merge with the program's.
         lForm.mPanelProgram.mProgram.AddProject(New sTPProject(lProgram, "Second", Template))
         lForm.mPanelProgram.RePopulatePanel()
         Assert.Equal(2, lForm.mPanelProgram.mPanel.Controls.OfType(Of ccProjectRow).Count)
+        Assert.Equal({"External", "Internal"}, lProgram.mSkillSets.mSSTypes.mTypes.Select(Function(t) t.Name))
         lForm.mPanelProgram.HandleRemoveProject(lProgram.mProjects(0))
         Assert.Equal("Second", lForm.mPanelProgram.mPanel.Controls.OfType(Of ccProjectRow).Single.mProject.Name)
         Assert.Equal(0, lForm.mPanelProgram.mPanel.Controls.OfType(Of ccProjectRow).Single.Top)
@@ -146,6 +148,11 @@ Public Class PlannerTests
         lForm.mPanelProgram.HandleProjectClick(lProgram.mProjects(0))
         Assert.True(lForm.mPanelProject.Visible)
         Assert.Same(lProgram.mProjects(0), lForm.mPanelProject.mProject)
+
+        ' Project Select goes back to the program's project list.
+        Click(lForm.mBtnProject)
+        Assert.True(lForm.mPanelProgram.Visible)
+        Assert.False(lForm.mPanelProject.Visible)
     End Sub
 
     <Fact>
@@ -280,15 +287,17 @@ Public Class PlannerTests
         Dim lProgram As sTPProgram = MakeProgram(lForm.mPlanner, "Alpha")
         lForm.mPanelPlanner.HandleProgramChange(lProgram)
         lForm.mPanelProgram.HandleProjectClick(lProgram.mProjects(0))
+        Assert.False(lForm.mBtnBack.Enabled)
         lForm.mPanelProject.LoadBox(sTPConst.BoxType.STAGE)
-        lForm.mPanelProject.LoadBox(sTPConst.BoxType.FIXEDCOST)
         Assert.True(lForm.mBtnBack.Enabled)
 
+        ' The project's first box was recorded before the visit's NONE mark; Back passes over it.
         Click(lForm.mBtnBack)
-        Assert.IsType(Of ccStageBox)(lForm.mPanelProject.mPanelBox.Controls(lForm.mPanelProject.mPanelBox.Controls.Count - 1))
+        Assert.IsType(Of ccWorkstream2Box)(lForm.mPanelProject.mPanelBox.Controls(lForm.mPanelProject.mPanelBox.Controls.Count - 1))
+        Assert.False(lForm.mBtnBack.Enabled)
         Assert.True(lForm.mBtnForward.Enabled)
         Click(lForm.mBtnForward)
-        Assert.IsType(Of ccFixedCostBox)(lForm.mPanelProject.mPanelBox.Controls(lForm.mPanelProject.mPanelBox.Controls.Count - 1))
+        Assert.IsType(Of ccStageBox)(lForm.mPanelProject.mPanelBox.Controls(lForm.mPanelProject.mPanelBox.Controls.Count - 1))
         Assert.False(lForm.mBtnForward.Enabled)
     End Sub
 
