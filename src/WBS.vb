@@ -27,7 +27,7 @@ Partial Public Class ccStageSlider
 
     Public Property Duration() As Long
         Get
-            Return CLng(mLabelDuration.Text)
+            Return CLng(VB.Replace(mLabelDuration.Text, " wks", ""))
         End Get
         Set(ByVal Value As Long)
             mLabelDuration.Text = CStr(Value) & " wks"
@@ -197,7 +197,7 @@ Partial Public Class ccTaskPanel
             Exit Sub
         End If
         mTask.mName = mTxtTask.Text
-        If mIsNew And Trim(mTxtTask.Text <> "") Then
+        If mIsNew And Trim(mTxtTask.Text) <> "" Then
             mIsNew = False
             Me.BackColor = Color.Wheat
             Button1.Visible = True

@@ -189,6 +189,10 @@ Public Class WorkstreamTests
         Assert.Equal("100.0%", f.mTxtTotalPercent.Text)
 
         Dim blank As ccTaskPanel = panels()(2)
+        ' A name of spaces alone leaves the new row blank.
+        blank.mTxtTask.Text = "  "
+        Raise(blank.mTxtTask, "OnValidating", New CancelEventArgs)
+        Assert.Equal(3, panels().Length)
         blank.mTxtTask.Text = "Review"
         Raise(blank.mTxtTask, "OnValidating", New CancelEventArgs)
         blank.mTxtPercent.Text = "20"
