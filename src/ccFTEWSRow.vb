@@ -75,6 +75,8 @@ Public Class ccFTEWSRow
         mPanelStage.Width = wpos.X
         Me.Width = (mPanelStage.Width + mPanelTitle.Width)
 
+        Me.ResumeLayout()
+
     End Sub
 
     Private Sub RecalcRow(ByVal sender As Object, ByVal e As EventArgs)
