@@ -50,10 +50,12 @@ Public Class ccProjectPartnerBox
     Public Sub MyInit()
         Me.SuspendLayout()
 
+        If Not pFont Is Nothing Then pFont.Dispose()
         pFont = New Drawing.Font(mLblProjectPartner.Font, Drawing.FontStyle.Regular)
         If Not mPanel Is Nothing Then
             mPanel.Visible = False
             Me.Controls.Remove(mPanel)
+            mPanel.Dispose()
             mPanel = Nothing
         End If
         mPanel = New Panel
