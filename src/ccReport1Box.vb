@@ -16,6 +16,8 @@ Public Class ccReport1Box
     ''' A regular-style copy of the stage-name label font, shared by most cells.
     ''' </summary>
     Friend pFont As Font
+    Private mDateFont As Font
+    Private mItalicFont As Font
 
     ''' <summary>
     ''' Hides the control and drops the panel field. The base Dispose then disposes the child
@@ -25,6 +27,9 @@ Public Class ccReport1Box
         Me.Visible = False
         mPanel = Nothing
         MyBase.Dispose()
+        If pFont IsNot Nothing Then pFont.Dispose()
+        If mDateFont IsNot Nothing Then mDateFont.Dispose()
+        If mItalicFont IsNot Nothing Then mItalicFont.Dispose()
     End Sub
     ''' <summary>
     ''' MyClass.New must run first. MyInit builds pFont from mLblStageName.Font, which exists only
@@ -57,6 +62,8 @@ Public Class ccReport1Box
         Dim lHomeLoc As New Point(0, 72)
         Dim startLoc As New Point(224, 24)
         pFont = New Font(mLblStageName.Font, FontStyle.Regular)
+        mItalicFont = New Font(pFont, FontStyle.Italic)
+        mDateFont = New Font("Verdana", 7.0!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
         mPanel = New Panel
         mPanel.SuspendLayout()
         mPanel.Location = New Point(0, 24)
@@ -70,6 +77,8 @@ Public Class ccReport1Box
         ' never added to the control. Every later stage loop depends on at least one stage.
         If mTPProject.Stages.Stages Is Nothing OrElse mTPProject.Stages.Stages.Length = 0 Then
             MsgBox("There are no Stages.  This report cannot be created.")
+            mPanel.ResumeLayout(False)
+            Me.ResumeLayout(False)
             Exit Sub
         End If
         ' An empty or missing workstream list produces a single "None" row in place of
@@ -128,7 +137,7 @@ Public Class ccReport1Box
         For Each vStage In mTPProject.Stages.Stages
             lb = New Label
             ' The smaller 7 point font lets a "M/d/yy - M/d/yy" range fit in a 128-wide cell.
-            lb.Font = New Font("Verdana", 7.0!, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+            lb.Font = mDateFont
             lb.TextAlign = ContentAlignment.MiddleCenter
             lb.Text = vStage.StartDate.ToString("M/d/yy") + " - " + vStage.EndDate.ToString("M/d/yy")
             lb.Width = 128
@@ -198,7 +207,7 @@ Public Class ccReport1Box
 
         If hasWorkstreams = False Then
             lbl = New Label
-            lbl.Font = New Font(pFont, FontStyle.Italic)
+            lbl.Font = mItalicFont
             lbl.TextAlign = ContentAlignment.MiddleLeft
             lbl.Text = "None"
 
@@ -509,7 +518,7 @@ Public Class ccReport1Box
 
         If hasFixedCosts = False Then
             lbl = New Label
-            lbl.Font = New Font(pFont, FontStyle.Italic)
+            lbl.Font = mItalicFont
             lbl.TextAlign = ContentAlignment.MiddleLeft
             lbl.Text = "None"
 
@@ -566,6 +575,7 @@ Public Class ccReport1Box
                 lbl.Font = pFont
                 lbl.TextAlign = ContentAlignment.MiddleLeft
                 lbl.Text = vFixedCost.Name
+                lbl.UseMnemonic = False
                 lbl.Width = 225
                 lbl.Height = 25
                 lbl.Location = lHomeLoc
