@@ -81,6 +81,8 @@ Public Class ccReport3Box
         ' exit returns before the panel is filled or added.
         If mTPProject.Stages.Stages Is Nothing = True OrElse mTPProject.Stages.Stages.Length = 0 Then
             MsgBox("There are no Stages.  This report cannot be created.")
+            mPanel.Dispose()
+            Me.ResumeLayout(False)
             Exit Sub
         End If
         ' With no workstreams, a single None row is drawn in place of the workstream rows, and the
@@ -914,8 +916,8 @@ Public Class ccReport3Box
 
     Private Sub mBtnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnReport.Click
 
+        Dim mExcel As Object = Nothing
         Try
-            Dim mExcel As Object
             ' Excel is late-bound through COM. Any failure, including Excel not being present,
             ' raises an exception that the Catch below reports.
             mExcel = CreateObject("Excel.Application")
@@ -936,6 +938,15 @@ Public Class ccReport3Box
 
         Catch ex As Exception
             ' This catches failures both from starting Excel and from writing the sheet.
+            If Not mExcel Is Nothing Then
+                Try
+                    mExcel.DisplayAlerts = False
+                    mExcel.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(mExcel)
+                Catch
+                End Try
+                mExcel = Nothing
+            End If
             MsgBox("There was an exception: " & ex.Message & vbCrLf & _
                    vbCrLf & _
                    "You must have Microsoft Office installed in order to use this functionality.")
@@ -998,6 +1009,7 @@ Public Class ccReport3Box
             Dim mType As sSSType
 
 
+            If Not mTPProject.Workstreams.Workstreams Is Nothing Then
             For Each mSW In mTPProject.Workstreams.Workstreams
                 mColIndex = 1
                 ' The workstream name takes a row of its own with no figures.
@@ -1072,6 +1084,7 @@ Public Class ccReport3Box
                 .Cells(mRowIndex, mColIndex + 2) = Format(mSW.Cost, "C")
                 mRowIndex = mRowIndex + 1
             Next
+            End If
 
             ' Totals Line
             mColIndex = 1
