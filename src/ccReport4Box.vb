@@ -96,6 +96,7 @@ Public Class ccReport4Box
         ' added, so only the designer controls remain.
         If (mTPProject.Stages.Stages Is Nothing) OrElse (mTPProject.Stages.Stages.Length = 0) Then
             MsgBox("There are no Stages.  This report cannot be created.")
+            Me.ResumeLayout(False)
             Exit Sub
         End If
 
@@ -430,13 +431,13 @@ Public Class ccReport4Box
                 pLocation.X = pLocation.X + (.Width - 1)
                 mPanel.Controls.Add(cLbl)
             End With
-            'dur
+            'cost
             cLbl = New System.Windows.Forms.Label
             With cLbl
                 .Font = pFont
                 .TextAlign = ContentAlignment.MiddleCenter
                 .Text = ""
-                .Width = 100
+                .Width = 175
                 .Height = 25
                 .Location = pLocation
                 .BorderStyle = BorderStyle.FixedSingle
@@ -444,13 +445,13 @@ Public Class ccReport4Box
                 pLocation.X = pLocation.X + (.Width - 1)
                 mPanel.Controls.Add(cLbl)
             End With
-            'hour
+            'cost+
             cLbl = New System.Windows.Forms.Label
             With cLbl
                 .Font = pFont
                 .TextAlign = ContentAlignment.MiddleCenter
                 .Text = ""
-                .Width = 100
+                .Width = 175
                 .Height = 25
                 .Location = pLocation
                 .BorderStyle = BorderStyle.FixedSingle
@@ -1140,7 +1141,7 @@ Public Class ccReport4Box
 
     Private Sub mBtnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnReport.Click
 
-        Dim pExcel As Object
+        Dim pExcel As Object = Nothing
         Dim pBook As Object
 
         Try
@@ -1165,6 +1166,15 @@ Public Class ccReport4Box
             ' Every exception lands here, including any raised inside WriteReport, with the same
             ' hint about Office.
             MsgBox("There was an exception: " & ex.Message & vbNewLine & vbNewLine & "You must have Microsoft Office installed in order to use this functionality.")
+            If pExcel IsNot Nothing Then
+                Try
+                    pExcel.DisplayAlerts = False
+                    pExcel.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(pExcel)
+                Catch
+                End Try
+                pExcel = Nothing
+            End If
 
         End Try
 
@@ -1269,7 +1279,7 @@ Public Class ccReport4Box
                 SCol = SCol + 3
             Next
             'total
-            pSheet.Cells(SRow, SCol) = cSS.DurationInWeeks()
+            pSheet.Cells(SRow, SCol) = ""
             pSheet.Cells(SRow, SCol + 1) = mTPProject.Skillsets.Hours([cType])
             pSheet.Cells(SRow, SCol + 2) = Format(mTPProject.Skillsets.Cost([cType]), "C")
             pSheet.Cells(SRow, SCol + 3) = Format(mTPProject.Skillsets.CostOH([cType]) + mTPProject.Skillsets.Cost([cType]), "C")

@@ -104,6 +104,8 @@ Public Class ExportReportTests
         lSheet = ReportSheet(lForm, sTPConst.BoxType.REPORT4)
         Dim lRow = Row(lSheet, 0, "Dev")
         Assert.Equal({CStr(lDev.Hours(lPlan)), CStr(lDev.Hours(lMake)), Format(lDev.Cost, "C"), Format(lDev.CostOH + lDev.Cost, "C")}, {lRow(5), lRow(8), lRow(11), lRow(12)})
+        ' A type's Sub Total leaves the duration blank, as the screen does.
+        Assert.All(lSheet.Where(Function(r) r(0) = "Sub Total"), Sub(r) Assert.Equal("", r(9)))
 
         ' Partner summary: partner hours per stage and in total, and cost.
         lSheet = ReportSheet(lForm, sTPConst.BoxType.REPORT5)
