@@ -83,6 +83,7 @@ Public Class ccReport5Box
             ' Every column is built per stage, so with no stages there is nothing to lay out. The
             ' method returns before mPanel is added, and only the designer labels show.
             MsgBox("There are no Stages.  This report cannot be created.")
+            ResumeLayout(False)
             Exit Sub
         End If
 
@@ -551,7 +552,7 @@ Public Class ccReport5Box
         ' column 1 for each partner.
         prow = 1
 
-        For Each pProjectPartner In mTPProject.ProjectPartners.mProjectPartners
+        For Each pProjectPartner In If(mTPProject.ProjectPartners.mProjectPartners, New sProjectPartner() {})
             With pExcelWorkSheet
                 .Cells(pcol, prow).Value = pProjectPartner.Name
                 .Cells(pcol, prow + 1).Value = pProjectPartner.mSkillset.Name
