@@ -69,7 +69,7 @@ Public Class ccStageHeader
 
         ' Height follows the last label created, falling back to RowHeight when no link labels
         ' were created.
-        If mMakeHigh Then
+        If mMakeHigh AndAlso myStageLblTxt IsNot Nothing Then
             Me.Height = myStageLblTxt.Height
         ElseIf myStageLbl Is Nothing Then
             Me.Height = sTPConst.RowHeight
