@@ -45,12 +45,9 @@ Public Class ccStageRow
         If Not mDateEnabled Then
             Me.mStartDate.Enabled = False
             Me.mEndDate.Enabled = False
-        ElseIf mStages.StartDateDriver = -1 Then
-            mStartDate.Enabled = False
-            Me.mEndDate.Enabled = True
         Else
-            Me.mStartDate.Enabled = True
-            Me.mEndDate.Enabled = False
+            Me.mStartDate.Enabled = (mStages.StartDateDriver = mStage.ID)
+            Me.mEndDate.Enabled = (mStages.EndDateDriver = mStage.ID)
         End If
 
         ' Orders run from 0 to CountOrder - 1; with 4 stages the row at order 0 hides Up and the
