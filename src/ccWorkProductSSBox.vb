@@ -103,7 +103,7 @@ Public Class ccWorkProductSSBox
         ' The box is kept 50 pixels wider and taller than its panel.
         Me.Size = New Size(mPanel.Width + 50, mPanel.Height + 50)
 
-        For Each lControl As Control In Controls
+        For Each lControl As Control In mPanel.Controls
             If TypeOf lControl Is ccWorkProductSSRow Then
                 Dim lWorkProductSSRow As ccWorkProductSSRow = CType(lControl, ccWorkProductSSRow)
 
@@ -157,6 +157,7 @@ Public Class ccWorkProductSSBox
         For Each lControl In arrControls
             If TypeOf lControl Is ccWorkProductSSRow Then
                 Me.mPanel.Controls.Remove(lControl)
+                lControl.Dispose()
             End If
         Next
     End Sub
