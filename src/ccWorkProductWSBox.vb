@@ -211,6 +211,7 @@ Public Class ccWorkProductWSBox
         Me.mSkillsetSummary.Visible = False
         mSS.Location = Me.mSkillsetSummary.Location
         Me.Controls.Remove(mSkillsetSummary)
+        Me.mSkillsetSummary.Dispose()
         Me.mSkillsetSummary = Nothing
 
         Me.Controls.Add(mSS)
