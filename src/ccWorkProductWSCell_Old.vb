@@ -53,7 +53,7 @@ Public Class ccWorkProductWSCell_Old
         ' Items are the project's skill set objects; DisplayMember shows each one's Name.
         mCmbSkill.Items.AddRange(mWorkProductStage.mWorkProduct.mWorkProducts.mTPProject.Skillsets.Skillsets)
         mCmbSkill.DisplayMember = "Name"
-        If Not mWorkProductStage.Enabled Then mCmbSkill.Enabled = False
+        If Not mWorkProductStage.Enabled Then mTextBox.Enabled = False : mCmbSkill.Enabled = False
         Me.ResumeLayout()
     End Sub
 
