@@ -95,8 +95,9 @@ Public Class ccWorkstream2Box
     End Sub
 
     Private Sub HandleSizeChange(ByVal lTitleWidth As Long, ByVal lRowWidth As Long)
-        ' Only the title width is stored. Rows are laid out with the existing mRowWidth.
+        ' Both widths are stored before the rows are laid out.
         Me.mTitleWidth = lTitleWidth
+        Me.mRowWidth = lRowWidth
         PositionControls()
     End Sub
 
