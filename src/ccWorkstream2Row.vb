@@ -174,7 +174,7 @@ Public Class ccWorkstream2Row
         Left = MousePosition.X - (w.Width)
         If Left < 0 Then Left = 0
         With w
-            .Location = New Point(Left, MousePosition.Y - (w.Height / 2))
+            .Location = New Point(Left, Top)
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here
             ' explicitly.
             .ShowDialog(Me)
@@ -213,7 +213,11 @@ Public Class ccWorkstream2Row
     End Sub
 
     Private Sub HandleLabelExit(ByVal sender As Object, ByVal e As EventArgs) Handles mLabelWorkstream.MouseLeave
+        Dim lOldFont As Font = mLabelWorkstream.Font
         mLabelWorkstream.Font = sTPConst.FontLinkLabel
+        If lOldFont IsNot Nothing AndAlso lOldFont IsNot sTPConst.FontLinkLabel Then
+            lOldFont.Dispose()
+        End If
     End Sub
 
     ''' <summary>
