@@ -28,7 +28,7 @@ Public Class sFixedCosts
         lOrder = mNextOrder
         mNextOrder = mNextOrder + 1
         NewFixedCost = New sFixedCost(pName, CInt(lID), CInt(lOrder), Me)
-        ReDim Preserve mFixedCosts(mFixedCosts.Length)
+        ReDim Preserve mFixedCosts(If(mFixedCosts Is Nothing, 0, mFixedCosts.Length))
         mFixedCosts(mFixedCosts.Length - 1) = NewFixedCost
         Call Reorder()
     End Function
@@ -185,7 +185,7 @@ Public Class sFixedCosts
         oXElement.SetAttribute("NextID", CStr(mNextID))
         oXElement.SetAttribute("NextOrder", CStr(mNextOrder))
         oElement.AppendChild(oXElement)
-        For mStageOrder = 0 To UBound((mFixedCosts))
+        For mStageOrder = 0 To If(mFixedCosts Is Nothing, -1, UBound(mFixedCosts))
             pXSystem = oXML.CreateElement("FixedCost")
             With pXSystem
                 .SetAttribute("Name", mFixedCosts(mStageOrder).Name)
