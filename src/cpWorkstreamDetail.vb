@@ -81,14 +81,15 @@ Public Class cpWorkstreamDetail
 
     Private Sub OnClose(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If mCalcBasis <> cmbCalcBasis.SelectedIndex Then
-            ' Declining leaves the sub before anything is written back, so name, colour, basis and
-            ' stage edits are all dropped, yet the form still closes.
+            ' Declining leaves the sub before anything is written back and keeps the form open, so
+            ' name, colour, basis and stage edits can still be changed.
             If MsgBox("Changing the cost basis for a work stream will delete all existing work products or FTEs.  Are you sure you would like to continue with this change?", MsgBoxStyle.OkCancel, "Confirm Calculation Basis Change") = MsgBoxResult.Ok Then
                 ' These deletions run before the new values are assigned, so they stand even if an
                 ' assignment below throws.
                 mWorkstream.DeleteWorkProducts()
                 mWorkstream.DeleteFTEs()
             Else
+                e.Cancel = True
                 Exit Sub
             End If
         End If
@@ -121,7 +122,8 @@ Public Class cpWorkstreamDetail
     End Sub
 
     Private Sub mButtonColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mButtonColor.Click
-        mColorDialog.ShowDialog()
-        mPanelColor.BackColor = mColorDialog.Color
+        If mColorDialog.ShowDialog() = DialogResult.OK Then
+            mPanelColor.BackColor = mColorDialog.Color
+        End If
     End Sub
 End Class
