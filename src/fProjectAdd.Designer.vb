@@ -79,7 +79,7 @@ Partial Class fProjectAdd
         Me.oFileDialog.DefaultExt = "tpt"
         Me.oFileDialog.Filter = "Cydetec Planner Documents|*.tpd|Cydetec Planner Templates|*.tpt|All Files|*.*"
         Me.oFileDialog.FilterIndex = 2
-        Me.oFileDialog.InitialDirectory = "%my documents%"
+        Me.oFileDialog.InitialDirectory = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal)
         Me.oFileDialog.Title = "Open project template"
         '
         'Button1
