@@ -109,11 +109,6 @@ Public Class fProjectPartner
                 Exit Sub
             End Try
         End If
-        If Not mProjectPartner Is Nothing Then
-            ' Writes the rate to an existing partner as soon as the box is validated, before Save
-            ' is pressed.
-            mProjectPartner.mRate = Convert.ToDouble(pDec)
-        End If
         mTxtRate.Text = Format(pDec, "C")
 
     End Sub

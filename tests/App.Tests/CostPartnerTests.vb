@@ -157,6 +157,11 @@ Public Class CostPartnerTests
 
         Enter(lCells(2), "10")
         Dim lAcme = lPanel.mProject.ProjectPartners.mProjectPartners(0)
+        ' A rate typed in the partner dialog is dropped when it is cancelled.
+        Dim lEdit As New fProjectPartner(lPanel.mProject.ProjectPartners, lAcme)
+        Enter(lEdit.mTxtRate, "999")
+        Raise(lEdit.btnCancel, "OnClick", EventArgs.Empty)
+        Assert.Equal(70.0, lAcme.mRate)
         ' Developer hours per stage come from the FTE: 1x2, 2x4 and 0.5x2 weeks of 40 hours.
         Dim lStages = lPanel.mProject.Stages.Stages
         Assert.Equal({40.0, 80.0, 4.0}, lStages.Select(Function(s) lAcme.Hours(s)))
