@@ -120,18 +120,20 @@ Partial Class fWPImport
                 'add new columns to the datatable for any new stages picked up since the user first picked import work products
                 Dim c As DataColumn
                 ' This adds a column for each header cell from index 4 onward. The loop only ends
-                ' when something throws: either the index runs past the last header cell, or
-                ' Columns.Add meets a header name already in the table. So any headers after the
-                ' first existing stage name are not added.
+                ' when something throws, normally when the index runs past the last header cell.
+                ' Header names already in the table are skipped, so later new stage names are
+                ' still added.
                 Try
                     Dim i As Short = 4
                     While True
                         'add a new column to the data for each header name in case anything has changed
                         Dim ColumnName As String
                         ColumnName = sss(i)
-                        c = New DataColumn(ColumnName)
-                        c.ColumnMapping = System.Data.MappingType.Attribute
-                        Me.mDataTable.Columns.Add(c)
+                        If Not Me.mDataTable.Columns.Contains(ColumnName) Then
+                            c = New DataColumn(ColumnName)
+                            c.ColumnMapping = System.Data.MappingType.Attribute
+                            Me.mDataTable.Columns.Add(c)
+                        End If
                         c = Nothing
                         i = i + 1
                     End While
@@ -164,6 +166,10 @@ loopEnd:
             mDataTable.LoadDataRow(obj, True)
             mDataTable.EndLoadData()
         Catch ex As Exception
+            Try
+                mDataTable.EndLoadData()
+            Catch
+            End Try
             obj = Nothing
             Return False
         End Try
@@ -326,6 +332,7 @@ loopEnd:
                 End Select
             End If
             Dim pRow As DataRow
+            Dim RowsFailed As Boolean = False
             For Each pRow In mDataTable.Rows
                 If pRow.RowError = "" And pRow.RowState <> DataRowState.Deleted Then
 
@@ -368,12 +375,14 @@ loopEnd:
                     Catch ex As Exception
                         'identify the rows that didn't write correctly
                         ShowHelpTip("!! Some rows failed to create work products.  Please verify that all work products made it in.")
+                        RowsFailed = True
                     End Try
                 End If
             Next
             pRow = Nothing
+            If RowsFailed Then MsgBox("Some rows failed to create work products.  Please verify that all work products made it in.", MsgBoxStyle.Exclamation, "Import")
             ' The owner panel is reloaded before closing, even if some rows failed. Those failures
-            ' are reported only through the tooltip title.
+            ' are reported in a message box before closing.
             Me.RefreshMainForm()
             Me.Close()
         End If
