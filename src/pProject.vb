@@ -182,6 +182,7 @@ Partial Public Class pProject
         Try
             'Remove the current box
             If mBox IsNot Nothing Then mBox.Dispose()
+            mBox = Nothing
             mStartPoint = New Point(0, 0)
             ' This is paired with ResumeLayout after the Try block, so layout resumes even when
             ' building the box throws.
