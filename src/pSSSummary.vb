@@ -5,6 +5,7 @@ Public Class pSSSummary
     Friend mProgram As sTPProgram
     Friend mPoint As Point
     Friend mFont As Font
+    Private mBoldFont As Font
 
     ''' <summary>
     ''' LoadProgram must run before DrawReport. It supplies the program that DrawReport reads and
@@ -122,7 +123,7 @@ Public Class pSSSummary
 
         ' This moves the start back to the Monday of its week. For example, a Wednesday (DayOfWeek
         ' 3) moves back two days.
-        lStartWeek = DateAdd(DateInterval.Day, -lStart.DayOfWeek + 1, lStart)
+        lStartWeek = DateAdd(DateInterval.Day, -((lStart.DayOfWeek + 6) Mod 7), lStart)
 
         lWeek = lStartWeek
         lWeekEnd = DateAdd(DateInterval.WeekOfYear, 1, lWeek)
@@ -329,6 +330,7 @@ Public Class pSSSummary
                             Dim lLastWeek As Date = DateAdd(DateInterval.DayOfYear, -1, lWeekEnd)
 
                             While lWeek <= lFin
+                                lLastWeek = DateAdd(DateInterval.DayOfYear, -1, lWeekEnd)
                                 lT = lSkill.FTEEquiv(lWeek, lLastWeek)
                                 ' lWeekly collects the current type's subtotal, and lTotals
                                 ' collects the grand total across all types. Both use the same
@@ -340,7 +342,8 @@ Public Class pSSSummary
                                 ' exactly at capacity stays in normal style.
                                 If lT > lSkill.FTECapacity Then
                                     lLabel.ForeColor = Color.Red
-                                    lLabel.Font = New Font(lLabel.Font, FontStyle.Bold)
+                                    If mBoldFont Is Nothing Then mBoldFont = New Font(mFont, FontStyle.Bold)
+                                    lLabel.Font = mBoldFont
                                 End If
                                 lLabel.Location = lLoc
                                 lLoc.X += lLabel.Width
@@ -496,6 +499,7 @@ Public Class pSSSummary
         ' False skips an immediate layout pass, because every position has already been set by
         ' hand.
         Me.ResumeLayout(False)
+        lFont.Dispose()
 
     End Sub
 
@@ -567,7 +571,7 @@ Public Class pSSSummary
         lStart = mProgram.StartDate
         lFin = mProgram.EndDate
 
-        lStartWeek = DateAdd(DateInterval.Day, -lStart.DayOfWeek + 1, lStart)
+        lStartWeek = DateAdd(DateInterval.Day, -((lStart.DayOfWeek + 6) Mod 7), lStart)
 
         lWeek = lStartWeek
         lWeekEnd = DateAdd(DateInterval.WeekOfYear, 1, lWeek)
@@ -656,6 +660,7 @@ Public Class pSSSummary
                             Dim lLastWeek As Date = DateAdd(DateInterval.DayOfYear, -1, lWeekEnd)
 
                             While lWeek <= lFin
+                                lLastWeek = DateAdd(DateInterval.DayOfYear, -1, lWeekEnd)
                                 lT = lSkill.FTEEquiv(lWeek, lLastWeek)
                                 ' Here lI indexes lWeekly and lTotals, while lCol tracks the sheet
                                 ' column. Week k is written to column 5 + k and stored at index k.
