@@ -68,6 +68,8 @@ Public Class sCalcBasiss
 		For Each xmlnode In xmlnodelist
 			xmlelem = DirectCast(xmlnode, XmlElement)
 			m_CalcBasiss(i) = New sCalcBasis()
+			m_CalcBasiss(i).Name = xmlelem.GetAttribute("Name")
+			m_CalcBasiss(i).ID = DirectCast([Enum].Parse(GetType(sCalcBasis.Type), xmlelem.GetAttribute("ID")), sCalcBasis.Type)
 			i += 1
 		Next
 
