@@ -47,6 +47,7 @@ Public Class sModelVar
 
 		If pModelVar Is Nothing Then
 			MsgBox("There was an error creating the default model vars for this work stream.  The app may have to restart.  For now please update this manually before adding items to the workstream (Bug1).")
+			Return Nothing
 		End If
 
 		Dim mNewModelVar = New sModelVar(pModelVar.mWorkstream, pStage)
@@ -170,6 +171,7 @@ Public Class sModelVar
 		End With
 
 		vXMLElement = oElement.AppendChild(vXMLElement)
+		bSave = True
 		Save = bSave
 	End Function
 	''' <summary>
