@@ -15,6 +15,7 @@ Public Class sProjectPartners
 
         Dim lProjectPartner As sProjectPartner
 
+        If mProjectPartners Is Nothing Then ReDim mProjectPartners(-1)
         lProjectPartner = New sProjectPartner(pName, mProjectPartners.Length + 1, mProjectPartners.Length + 1, Me, pSkillset, pRate)
         ReDim Preserve mProjectPartners(mProjectPartners.Length)
         mProjectPartners(mProjectPartners.Length - 1) = lProjectPartner
@@ -113,6 +114,7 @@ Public Class sProjectPartners
 
             Next lProjectPartnerStage
         Next
+        Return True
 
     End Function
     ''' <summary>
