@@ -69,7 +69,11 @@ Implements IComparable
 
         End Get
         Set(ByVal Value As Double)
-            m_RatePerHour = Value
+            If Me.OverheadPercent <> 0 Then
+                m_RatePerHour = Value / Me.OverheadPercent
+            Else
+                m_RatePerHour = Value
+            End If
         End Set
     End Property
 
