@@ -46,7 +46,7 @@ Module sStartUpModule
             UpdateLicense = Nothing
         End If
 
-        Cydetec.Close()
+        If Cydetec IsNot Nothing Then Cydetec.Close()
         Cydetec = Nothing
         ' The process exit code is always 0.
         Return 0
