@@ -282,10 +282,10 @@ Public Class sTPConst
     End Property
 
     ''' <summary>
-    ''' HOMEPATH carries no drive letter. "\Users\x" gives "\Users\x\Desktop", which resolves
-    ''' against the current drive.
+    ''' HOMEPATH carries no drive letter, so HOMEDRIVE is put in front of it. "C:" and "\Users\x"
+    ''' give "C:\Users\x\Desktop".
     ''' </summary>
     Public Shared Function UserDesktop() As String
-        UserDesktop = Environ("HomePath") & "\Desktop"
+        UserDesktop = Environ("HomeDrive") & Environ("HomePath") & "\Desktop"
     End Function
 End Class
