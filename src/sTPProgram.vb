@@ -199,7 +199,7 @@ Public Class sTPProgram
                 If (StartDate = #12:00:00 AM#) Then
                     StartDate = pProjectDate
                 Else
-                    If (pProjectDate < StartDate) Then StartDate = pProjectDate
+                    If (pProjectDate < StartDate AndAlso pProjectDate <> #12:00:00 AM#) Then StartDate = pProjectDate
                 End If
             Next
         End If
