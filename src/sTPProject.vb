@@ -313,12 +313,14 @@ Public Class sTPProject
             Scale = 70
         End Try
         Try
-            ' Both values share one Try. A bad WeekToDay resets DayToHour to 8 as well, even when
-            ' DayToHour parsed.
+            ' Each value has its own Try, so a bad WeekToDay leaves a parsed DayToHour as it is.
             DayToHour = CDbl(oThis.GetAttribute("DayToHour"))
-            WeekToDay = CDbl(oThis.GetAttribute("WeekToDay"))
         Catch ex As Exception
             DayToHour = 8
+        End Try
+        Try
+            WeekToDay = CDbl(oThis.GetAttribute("WeekToDay"))
+        Catch ex As Exception
             WeekToDay = 5
         End Try
     End Sub
@@ -528,6 +530,6 @@ Public Class sTPProject
         Me.m_WorkProducts.MergeSkillSets(pSkill1, pSkill2)
         Me.m_ProjectPartners.MergeSkillSets(pSkill1, pSkill2)
         Me.m_FTEs.MergeSkillSets(pSkill1, pSkill2)
-
+        MergeSkillSets = True
     End Function
 End Class
