@@ -84,7 +84,11 @@ Public Class sWorkProductStage
       End If
    End Function
    Public Function CostOH(ByRef pSkillset As sSkillset) As Double
-      CostOH = mSkillsets.CostOH(Hours(), pSkillset)
+      If mWorkProduct.mWorkstream.StageEnabled(mStage) Then
+         CostOH = mSkillsets.CostOH(Hours(), pSkillset)
+      Else
+         CostOH = 0
+      End If
    End Function
    Public Function Has(ByRef pSkillset As sSkillset) As Boolean
       If mSkillsets.Has(pSkillset) Then Return True
