@@ -552,7 +552,7 @@ Public Class sWorkProducts
         For Each wp In mWorkProducts
             If wp.mWorkstream Is pWorkstream And wp.mWorkstream.CalcBasis = sTPConst.CalcBasis.WorkProduct Then
                 For Each oStage In wp.mWPStage
-                    If oStage.mStage Is pStage Then
+                    If oStage.mStage Is pStage AndAlso Not oStage.mSkillsets Is Nothing AndAlso Not oStage.mSkillsets.mSkillsets Is Nothing Then
                         For Each oWPSkillset In oStage.mSkillsets.mSkillsets
                             If Not oSS Is Nothing Then
                                 bAllreadyAdded = True
