@@ -544,7 +544,7 @@ Public Class sWorkstream
     End If
     lWorkstreamElement.AppendChild(lModelVarElement)
     lElement = oElement.AppendChild(lWorkstreamElement)
-
+    Return True
   End Function
   ''' <summary>
   ''' Takes the model entry for pStage, the last one if there are several, and copies it onto every
