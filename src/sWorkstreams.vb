@@ -78,7 +78,7 @@ Public Class sWorkstreams
                                 End If
                         End Select
                     Catch ex As Exception
-                        MsgBox(ex)
+                        MsgBox(ex.Message)
                     End Try
                 Next
             End If
@@ -166,7 +166,7 @@ Public Class sWorkstreams
                                 End If
                         End Select
                     Catch ex As Exception
-                        MsgBox(ex)
+                        MsgBox(ex.Message)
                     End Try
 
                 Next
@@ -219,13 +219,15 @@ Public Class sWorkstreams
         oWorkstreams.SetAttribute("NextID", NextID)
         oWorkstreams = oElement.AppendChild(oWorkstreams)
 
-        If m_Workstreams Is Nothing Then Return Nothing
+        If m_Workstreams Is Nothing Then Return True
 
         Dim pWorkstream As sWorkstream
 
         For Each pWorkstream In m_Workstreams
             pWorkstream.Save(oXML, oWorkstreams)
         Next
+
+        Return True
 
     End Function
 
@@ -265,6 +267,8 @@ Public Class sWorkstreams
         'zero based index
         Dim x As Integer
 
+        If m_Workstreams Is Nothing Then Return Nothing
+
         For x = 0 To UBound(m_Workstreams)
             If m_Workstreams(x).GanttOrder = i Then Return m_Workstreams(x)
         Next
@@ -280,6 +284,8 @@ Public Class sWorkstreams
 
         'zero based index
         Dim x As Integer
+
+        If m_Workstreams Is Nothing Then Return Nothing
 
         For x = 0 To UBound(m_Workstreams)
             If m_Workstreams(x).ID = i Then Return m_Workstreams(x)
@@ -415,6 +421,7 @@ Public Class sWorkstreams
             Dim pWorkstream As sWorkstream
             ' The buffer has one spare slot and is trimmed to the match count. No matches gives a
             ' zero-length array.
+            If m_Workstreams Is Nothing Then Return New sWorkstream() {}
             Dim pWorkstreams(m_Workstreams.Length) As sWorkstream
             Dim i As Long = 0
             For Each pWorkstream In m_Workstreams
@@ -431,6 +438,7 @@ Public Class sWorkstreams
         Get
             Dim pWorkstream As sWorkstream
             ' Same trimming as WorkstreamsFTE, filtered on the work product basis.
+            If m_Workstreams Is Nothing Then Return New sWorkstream() {}
             Dim pWorkstreams(m_Workstreams.Length) As sWorkstream
             Dim i As Long = 0
             For Each pWorkstream In m_Workstreams
@@ -497,6 +505,7 @@ Public Class sWorkstreams
     Public Function FTEEqiv(ByRef pStage As sStage) As Double
 
         Dim Value As Double
+        If m_Workstreams Is Nothing Then Exit Function
         Dim pWorkstream As sWorkstream
         For Each pWorkstream In m_Workstreams
             Value = Value + pWorkstream.FTEEquiv(pStage)
@@ -508,6 +517,7 @@ Public Class sWorkstreams
     Public Function Hours(ByRef pStage As sStage) As Double
 
         Dim Value As Double
+        If m_Workstreams Is Nothing Then Exit Function
         Dim pWorkstream As sWorkstream
         For Each pWorkstream In m_Workstreams
             Value = Value + pWorkstream.Hours(pStage)
@@ -519,6 +529,7 @@ Public Class sWorkstreams
     Public Function Hours() As Double
 
         Dim Value As Double
+        If m_Workstreams Is Nothing Then Exit Function
         Dim pWorkstream As sWorkstream
         For Each pWorkstream In m_Workstreams
             Value = Value + pWorkstream.Hours
@@ -539,6 +550,8 @@ Public Class sWorkstreams
         Dim f As Boolean
 
         Dim pWorkstream As sWorkstream
+
+        If m_Workstreams Is Nothing Then Return Nothing
 
         For Each pWorkstream In m_Workstreams
             pSkillsets = pWorkstream.Skillsets
@@ -578,6 +591,8 @@ Public Class sWorkstreams
         Dim f As Boolean
 
         Dim pWorkstream As sWorkstream
+
+        If m_Workstreams Is Nothing Then Return Nothing
 
         For Each pWorkstream In m_Workstreams
             pSkillsets = pWorkstream.Skillsets(pStage)
