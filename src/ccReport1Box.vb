@@ -824,8 +824,8 @@ Public Class ccReport1Box
     ''' </summary>
     Private Sub mBtnReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mBtnReport.Click
         Dim temp As Date
+        Dim excelApp As Object = Nothing
         Try
-            Dim excelApp As Object
             Dim x As Object
 
             'Create a new instance of Microsoft Excel.
@@ -851,6 +851,15 @@ Public Class ccReport1Box
             'Show the message.
             MsgBox("There was an exception: " + objException.Message + vbCrLf + vbCrLf + _
             "You must have Microsoft Office installed in order to use this functionality.")
+            If Not excelApp Is Nothing Then
+                Try
+                    excelApp.DisplayAlerts = False
+                    excelApp.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp)
+                Catch
+                End Try
+                excelApp = Nothing
+            End If
         End Try
 
     End Sub

@@ -470,10 +470,11 @@ Public Class ccReport5Box
 #Region " Export to Excel "
 
     Private Sub mBtnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mBtnReport.Click
+        Dim pExcel As Object = Nothing
         Try
             ' Excel is reached late-bound through Object, which relies on Option Strict Off. No
             ' Excel interop reference is needed at compile time.
-            Dim pExcel As Object = CreateObject("Excel.Application")
+            pExcel = CreateObject("Excel.Application")
             Dim pWorkbook As Object = pExcel.Workbooks.Add
 
             WriteReport(pWorkbook)
@@ -490,6 +491,15 @@ Public Class ccReport5Box
         Catch exp As Exception
             ' Any failure, including one raised in WriteReport, shows this same message.
             MsgBox("There was an exception: " & exp.Message & vbCrLf & vbCrLf & "You must have Microsoft Office installed in order to use this functionality.")
+            If Not pExcel Is Nothing Then
+                Try
+                    pExcel.DisplayAlerts = False
+                    pExcel.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(pExcel)
+                Catch
+                End Try
+                pExcel = Nothing
+            End If
         End Try
     End Sub
 

@@ -422,7 +422,7 @@ Public Class ccWorkProductWSBox
 
     Private Sub mBtnExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mBtnExport.Click
 
-        Dim mApp As Object
+        Dim mApp As Object = Nothing
         Dim mStage As sStage
         Dim mSTD As sWorkProduct
         Dim mSTDs() As sWorkProduct
@@ -532,7 +532,15 @@ Public Class ccWorkProductWSBox
             mApp = Nothing
         Catch ex As Exception
             MsgBox("There was an exception: " & ex.Message & vbNewLine & vbNewLine & "You must have Microsoft Excel installed in order to use this functionality.")
-            mApp = Nothing
+            If Not mApp Is Nothing Then
+                Try
+                    mApp.DisplayAlerts = False
+                    mApp.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(mApp)
+                Catch
+                End Try
+                mApp = Nothing
+            End If
         End Try
 
 

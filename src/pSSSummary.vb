@@ -505,7 +505,7 @@ Public Class pSSSummary
 
 
     Private Sub mBtnReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mBtnExport.Click
-        Dim lExcel As Object
+        Dim lExcel As Object = Nothing
         Dim lWorkBook As Object
         Dim lException As Exception
 
@@ -531,6 +531,15 @@ Public Class pSSSummary
             ' writing the sheet.
             MsgBox("There was an exception: " & lException.Message & vbCrLf & vbCrLf & _
             "You must have Microsoft Office installed in order to use this functionality.")
+            If Not lExcel Is Nothing Then
+                Try
+                    lExcel.DisplayAlerts = False
+                    lExcel.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(lExcel)
+                Catch
+                End Try
+                lExcel = Nothing
+            End If
         End Try
 
     End Sub

@@ -19,7 +19,7 @@ Public Class sExport
         mTPProject = pTPProject
         ' The cursor is reset after the Try, so it comes back whether or not the export fails.
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Dim MyApp As Object
+        Dim MyApp As Object = Nothing
         Dim MyNewWbk As Object
 
         Dim xEndTime As DateTime
@@ -60,6 +60,15 @@ Public Class sExport
 
             MsgBox("There was an exception: " & exError.Message & vbCrLf & vbCrLf & _
                          "You must have Microsoft Project 2003 installed in order to use this functionality.")
+            If Not MyApp Is Nothing Then
+                Try
+                    MyApp.DisplayAlerts = False
+                    MyApp.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(MyApp)
+                Catch
+                End Try
+                MyApp = Nothing
+            End If
 
         End Try
 

@@ -10,6 +10,7 @@ Public Class Application
     Private mWorkbooks As New Workbooks()
 
     Public UserControl As Boolean
+    Public DisplayAlerts As Boolean = True
 
     Public ReadOnly Property Workbooks() As Workbooks
         Get
@@ -33,6 +34,11 @@ Public Class Application
             If value Then WriteFile()
         End Set
     End Property
+
+    ''' <summary>Closes every workbook unwritten, as Excel does when it quits without alerts.</summary>
+    Public Sub Quit()
+        mWorkbooks.mList.Clear()
+    End Sub
 
     Private Sub WriteFile()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "ExcelStandIn_" & Now.ToString("yyyyMMdd_HHmmss_") & Guid.NewGuid().ToString("N").Substring(0, 8) & ".txt")
