@@ -36,7 +36,7 @@ Public Class fCydetecPlanner
         Dim pDialog As System.Windows.Forms.OpenFileDialog
         pDialog = New System.Windows.Forms.OpenFileDialog()
         pDialog.Filter = sTPConst.FileFilter
-        pDialog.InitialDirectory = "My Documents"
+        pDialog.InitialDirectory = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal)
 
         ' Any result other than Cancel goes on to load the chosen file.
         If pDialog.ShowDialog() <> DialogResult.Cancel Then
