@@ -100,7 +100,7 @@ Public Class cpWorkstreamDetail
             MyClose()
         Catch ex As Exception
             e.Cancel = False
-            MsgBox(ex)
+            MsgBox(ex.Message)
         End Try
     End Sub
 

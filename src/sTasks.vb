@@ -112,7 +112,7 @@ Public Class sTasks
                         pNewTasks.Add(pTask)
 
                     Catch ex
-                        MsgBox(ex)
+                        MsgBox(ex.Message)
                     End Try
                 Next
             End If
