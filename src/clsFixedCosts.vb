@@ -203,6 +203,7 @@ Public Class sFixedCosts
             Next pStageCost
             mFixedCosts(mStageOrder).Save(oXElement)
         Next mStageOrder
+        Return True
     End Function
     ''' <summary>
     ''' Drops costs marked with order -1 and sorts the rest by Name through sFixedCost.CompareTo. It

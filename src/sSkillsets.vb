@@ -336,6 +336,7 @@ Public Class sSkillsets
             Next
         End If
 
+        Return True
     End Function
 
     Public Property Skillsets() As sSkillset()

@@ -210,6 +210,7 @@ Public Class sStages
             End With
             pElem.AppendChild(xElem)
         Next
+        Return True
     End Function
 
     Public Function IsDateDriver(ByRef pStage As sStage) As Boolean

@@ -125,6 +125,7 @@ Public Class sWSStages
             WSStages(n).mTasks.Save(oXML, nElem1)
             oXElem.AppendChild(nElem1)
         Next n
+        Return True
     End Function
     ''' <summary>
     ''' Drops pairings whose stage or workstream no longer exists in the project. The rest keep
