@@ -362,7 +362,7 @@ Public Class sStages
     Sub Delete(ByRef pStage As sStage)
         Dim NewStages(), Stage As sStage, i As Integer
 
-        'Issue #359 code to check if deleting a stage is a start or a end date driver
+        'Check if deleting a stage is a start or a end date driver
 
         If IsDateDriver(pStage) Then
             ' A stage that is not last hands the driver role to the next stage. The last stage
