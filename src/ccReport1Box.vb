@@ -851,15 +851,7 @@ Public Class ccReport1Box
             'Show the message.
             MsgBox("There was an exception: " + objException.Message + vbCrLf + vbCrLf + _
             "You must have Microsoft Office installed in order to use this functionality.")
-            If Not excelApp Is Nothing Then
-                Try
-                    excelApp.DisplayAlerts = False
-                    excelApp.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(excelApp)
-                Catch
-                End Try
-                excelApp = Nothing
-            End If
+            sExport.QuitExcel(excelApp)
         End Try
 
     End Sub

@@ -938,15 +938,7 @@ Public Class ccReport3Box
 
         Catch ex As Exception
             ' This catches failures both from starting Excel and from writing the sheet.
-            If Not mExcel Is Nothing Then
-                Try
-                    mExcel.DisplayAlerts = False
-                    mExcel.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(mExcel)
-                Catch
-                End Try
-                mExcel = Nothing
-            End If
+            sExport.QuitExcel(mExcel)
             MsgBox("There was an exception: " & ex.Message & vbCrLf & _
                    vbCrLf & _
                    "You must have Microsoft Office installed in order to use this functionality.")

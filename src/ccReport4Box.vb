@@ -1166,15 +1166,7 @@ Public Class ccReport4Box
             ' Every exception lands here, including any raised inside WriteReport, with the same
             ' hint about Office.
             MsgBox("There was an exception: " & ex.Message & vbNewLine & vbNewLine & "You must have Microsoft Office installed in order to use this functionality.")
-            If pExcel IsNot Nothing Then
-                Try
-                    pExcel.DisplayAlerts = False
-                    pExcel.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(pExcel)
-                Catch
-                End Try
-                pExcel = Nothing
-            End If
+            sExport.QuitExcel(pExcel)
 
         End Try
 

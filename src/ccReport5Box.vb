@@ -491,15 +491,7 @@ Public Class ccReport5Box
         Catch exp As Exception
             ' Any failure, including one raised in WriteReport, shows this same message.
             MsgBox("There was an exception: " & exp.Message & vbCrLf & vbCrLf & "You must have Microsoft Office installed in order to use this functionality.")
-            If Not pExcel Is Nothing Then
-                Try
-                    pExcel.DisplayAlerts = False
-                    pExcel.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(pExcel)
-                Catch
-                End Try
-                pExcel = Nothing
-            End If
+            sExport.QuitExcel(pExcel)
         End Try
     End Sub
 

@@ -532,15 +532,7 @@ Public Class ccWorkProductWSBox
             mApp = Nothing
         Catch ex As Exception
             MsgBox("There was an exception: " & ex.Message & vbNewLine & vbNewLine & "You must have Microsoft Excel installed in order to use this functionality.")
-            If Not mApp Is Nothing Then
-                Try
-                    mApp.DisplayAlerts = False
-                    mApp.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(mApp)
-                Catch
-                End Try
-                mApp = Nothing
-            End If
+            sExport.QuitExcel(mApp)
         End Try
 
 

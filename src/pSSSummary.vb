@@ -531,15 +531,7 @@ Public Class pSSSummary
             ' writing the sheet.
             MsgBox("There was an exception: " & lException.Message & vbCrLf & vbCrLf & _
             "You must have Microsoft Office installed in order to use this functionality.")
-            If Not lExcel Is Nothing Then
-                Try
-                    lExcel.DisplayAlerts = False
-                    lExcel.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(lExcel)
-                Catch
-                End Try
-                lExcel = Nothing
-            End If
+            sExport.QuitExcel(lExcel)
         End Try
 
     End Sub

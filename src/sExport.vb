@@ -60,19 +60,26 @@ Public Class sExport
 
             MsgBox("There was an exception: " & exError.Message & vbCrLf & vbCrLf & _
                          "You must have Microsoft Project 2003 installed in order to use this functionality.")
-            If Not MyApp Is Nothing Then
-                Try
-                    MyApp.DisplayAlerts = False
-                    MyApp.Quit()
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(MyApp)
-                Catch
-                End Try
-                MyApp = Nothing
-            End If
+            QuitExcel(MyApp)
 
         End Try
 
         System.Windows.Forms.Cursor.Current = Cursors.Arrow
+    End Sub
+
+    ''' <summary>
+    ''' Quits an Excel that an export started but could not finish, without asking to save, and
+    ''' releases it. A failure while quitting is ignored.
+    ''' </summary>
+    Friend Shared Sub QuitExcel(ByRef pExcel As Object)
+        If pExcel Is Nothing Then Exit Sub
+        Try
+            pExcel.DisplayAlerts = False
+            pExcel.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(pExcel)
+        Catch
+        End Try
+        pExcel = Nothing
     End Sub
 
     ''' <summary>
