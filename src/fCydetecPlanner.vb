@@ -55,10 +55,12 @@ Public Class fCydetecPlanner
         Dim flgOK As Boolean
         Me.Unload()
 
-        mPath = pPath
         flgOK = mPlanner.Load(pPath)
 
+        ' The path becomes the save target only once it has loaded, so a failed open never saves
+        ' the empty planner over it.
         If flgOK Then
+            mPath = pPath
             Me.Text = pPath
             ' Unload has already loaded the planner panel with the empty planner, and ShowPlanner
             ' only calls LoadPlanner when the panel is not loaded, so the flag is cleared to force
