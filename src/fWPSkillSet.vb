@@ -88,7 +88,7 @@ Public Class fWPSkillSet
 
     Public Sub RecalcPercent()
         Dim lInt As Double
-        If Not mSkillsets Is Nothing And Not mSkillsets.mSkillsets Is Nothing Then
+        If Not mSkillsets Is Nothing AndAlso Not mSkillsets.mSkillsets Is Nothing Then
             Dim lTemp As sWorkProductSkillset
             For Each lTemp In mSkillsets.mSkillsets
                 lInt += lTemp.mPercent
