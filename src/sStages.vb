@@ -198,7 +198,7 @@ Public Class sStages
         pElem.SetAttribute("NextID", NextID)
         pElem.SetAttribute("NextOrder", NextOrder)
         pElem = oElement.AppendChild(pElem)
-        For p = 0 To UBound(m_Stages)
+        For p = 0 To If(m_Stages Is Nothing, -1, UBound(m_Stages))
             xElem = oXML.CreateElement("Stage")
             With xElem
                 .SetAttribute("Name", m_Stages(p).Name)

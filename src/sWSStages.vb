@@ -3,7 +3,7 @@
 ''' Workstreams and Stages.
 ''' </summary>
 Public Class sWSStages
-    Private m_WSStages(0) As sWSStage
+    Private m_WSStages(-1) As sWSStage
     Private m_TPProject As sTPProject
     Sub New(ByRef pTPProject As sTPProject)
         m_TPProject = pTPProject

@@ -197,7 +197,8 @@ Public Class StageTests
 
     <Fact>
     Public Sub Durations_CountAndTotalTheStages()
-        Dim stages As sStages = MakeProject().Stages
+        Dim project As sTPProject = MakeProject()
+        Dim stages As sStages = project.Stages
         stages.GetStageByID(0).Duration = 1.5
         stages.GetStageByID(2).Duration = 1.5
         Assert.Equal(3, stages.Count)
@@ -209,6 +210,12 @@ Public Class StageTests
         Next
         Assert.Equal(0, stages.Count)
         Assert.Equal(0.0, stages.Duration())
+        ' The project still saves, with an empty Stages element.
+        Dim path As String = IO.Path.GetTempFileName()
+        project.Save(path)
+        Dim doc As New XmlDocument
+        doc.Load(path)
+        Assert.Equal(0, doc.SelectNodes("//Stages/Stage").Count)
     End Sub
 
     <Fact>
@@ -227,6 +234,11 @@ Public Class StageTests
         ' Deleting a workstream drops its pairings with it.
         project.Workstreams.Delete(project.Workstreams.GetWorkstreamByID(1))
         Assert.Equal(1, pairings.WSStages.Length)
+
+        ' A new, unloaded collection starts empty: a pairing it adds is found again.
+        Dim fresh As New sWSStages(project)
+        Assert.Same(fresh.GetWSStage(0, 1), fresh.GetWSStage(0, 1))
+        Assert.Equal(1, fresh.WSStages.Length)
     End Sub
 
 End Class
