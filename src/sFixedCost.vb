@@ -177,14 +177,14 @@ Public Class sFixedCost
     End Sub
     ''' <summary>
     ''' Replaces all entries with those read from the child elements. A child whose StageID matches
-    ''' no project stage is skipped. The array is then cut to the entries read, so stages missing
-    ''' from the XML are added by the lookups on first use.
+    ''' no project stage is skipped. The array is sized to the children, then cut to the entries
+    ''' read, so stages missing from the XML are added by the lookups on first use.
     ''' </summary>
     Public Sub Load(ByRef pNode As System.Xml.XmlElement)
         Dim xStage As System.Xml.XmlElement
         Dim nStage As System.Xml.XmlNode
         Dim mIndex As Integer
-        ReDim m_FixedCostStage(FixedCosts.mTPProject.Stages.CountOrder - 1)
+        ReDim m_FixedCostStage(pNode.ChildNodes.Count - 1)
         mIndex = 0
         If pNode.HasChildNodes Then
             For Each nStage In pNode.ChildNodes

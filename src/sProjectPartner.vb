@@ -174,9 +174,9 @@ Public Class sProjectPartner
     End Sub
 
 	''' <summary>
-	''' Replaces the pre-filled entries with those in the XML. The array is sized to the ordered
-	''' stage count before any child is read, then cut to the entries read, so stages missing from
-	''' the XML are added by the lookups on first use.
+	''' Replaces the pre-filled entries with those in the XML. The array is sized to the children
+	''' before any is read, then cut to the entries read, so stages missing from the XML are added
+	''' by the lookups on first use.
 	''' </summary>
 	Public Sub Load(ByRef pNode As XmlElement)
 
@@ -186,7 +186,7 @@ Public Class sProjectPartner
         Dim lIndex As Integer
 		Dim lTasks As sTasks
 
-		ReDim mProjectPartnerStage(mProjectPartners.mTPProject.Stages.CountOrder - 1)
+		ReDim mProjectPartnerStage(pNode.ChildNodes.Count - 1)
 		lIndex = 0
 
 		If pNode.HasChildNodes = True Then

@@ -95,6 +95,14 @@ Public Class CostPartnerTests
             Assert.Equal(200D, lFixedCosts.GetFixedCostSumByStageOrder(1))
             Assert.Equal(360.0, lFixedCosts.Cost())
         Next
+        ' A cost or a partner read with more entries than the project has stages keeps them all.
+        Dim lNode As New Xml.XmlDocument
+        lNode.LoadXml("<FixedCost><FixedCostStage StageID='1' Cost='1'/><FixedCostStage StageID='2' Cost='2'/><FixedCostStage StageID='3' Cost='3'/><FixedCostStage StageID='3' Cost='4'/></FixedCost>")
+        lHosting.Load(lNode.DocumentElement)
+        Assert.Equal(10D, lHosting.Sum)
+        lNode.LoadXml(lNode.OuterXml.Replace("Cost=", "Percent="))
+        lProject.ProjectPartners.mProjectPartners(0).Load(lNode.DocumentElement)
+        Assert.Equal(4, lProject.ProjectPartners.mProjectPartners(0).mProjectPartnerStage.Length)
     End Sub
 
     <Fact>
