@@ -371,9 +371,9 @@ Public Class sExport
         Dim xProject As Object
 
         ' Both counters restart on every export. Task IDs start at 1 because GetExportID
-        ' increments before returning. New resource IDs start at 1 because GetPPExportID returns
-        ' the counter before incrementing it. A resource whose mExportID is no longer -1 keeps the
-        ' value it already had.
+        ' increments before returning. Resource IDs start at 1 because GetPPExportID returns the
+        ' counter before incrementing it; each resource's mExportID is cleared as it is listed, so
+        ' every export numbers all of them afresh.
         mNextExportID = 0
         mNextPPExportID = 1
 
@@ -429,6 +429,7 @@ Public Class sExport
                 ' three fresh skillsets taking 1 to 3, the first fresh partner gets 4. The
                 ' assignment rows further down read mExportID directly, so this sheet has to be
                 ' written before them.
+                xSkillset.mExportID = -1
                 Resource_Table.Cells(jRow, 1) = GetPPExportID(xSkillset)
                 Resource_Table.Cells(jRow, 2) = xSkillset.Name
                 Resource_Table.Cells(jRow, 3) = xSkillset.mType.Name
@@ -441,6 +442,7 @@ Public Class sExport
             'Write Project Partners to Resoure Table
             For Each xPP In mTPProject.ProjectPartners.mProjectPartners
 
+                xPP.mExportID = -1
                 Resource_Table.Cells(jRow, 1) = GetPPExportID(xPP)
                 Resource_Table.Cells(jRow, 2) = xPP.mName
                 Resource_Table.Cells(jRow, 3) = "Project Partner"

@@ -139,6 +139,11 @@ Public Class ExportReportTests
         Assert.Equal({lTask(0), "Code", lLead.mSkillset.mExportID.ToString(), "Dev", FormatNumber(lLead.Hours(lMake) * lCode.mPercent, 2)}, Row(lBook("Assignment_Table"), 1, "Code"))
         Dim lGuide As sWorkProduct = lProject.Workstreams.Workstreams(1).GetWorkProducts()(0)
         Assert.Equal(FormatNumber(lGuide.GetWorkProductStage(lProject.Stages.Stages(0)).Hours, 2), Row(lBook("Assignment_Table"), 1, "Guide")(4))
+
+        ' Exporting again after a skill set is added numbers every resource afresh, none twice.
+        lProject.Skillsets.NewSkillset("Arch", 60, 1, "", 1).mType = lLead.mSkillset.mType
+        Dim lIDs = Exported(Sub() lForm.mExportProject.PerformClick())("Resource_Table").Skip(1).Select(Function(r) r(0))
+        Assert.Equal({"1", "2", "3", "4"}, lIDs.OrderBy(Function(i) i))
         lForm.Dispose()
     End Sub
 
